@@ -1,0 +1,52 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CopyPasteCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DeleteEventsrbTimeSpecifiedCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents UT1_UpdateEvent_CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DeleteEventsAll As System.Windows.Forms.CheckBox
+    Friend WithEvents UpdateOrDeleteEventmodeGroupBox As System.Windows.Forms.Button
+    Friend WithEvents DeleteEvents As System.Windows.Forms.Panel
+    Friend WithEvents Details As System.Windows.Forms.Panel
+    Friend WithEvents ChangeDefaultTimeZoneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ViewCurrentDefaultToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RunMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents UpdateEventsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewAllCalendarEvents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ListFilterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddEventMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents EditEventMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListEditEventMVCsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMVCsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateMVCsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMVEsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListAddEventMVCsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateMVEsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddEventMVEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditEventMVEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListEditEventMVEsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListAddEventMVEsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMVCToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateMVCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMVEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateMVEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewTatalEventCountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateSelectedEventToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteSelectEventToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+End Class
