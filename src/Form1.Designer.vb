@@ -5,13 +5,14 @@ Partial Public Class Form1
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent() Handles MyBase.Load, Me.FormClosing
+    Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.dgv_Output = New System.Windows.Forms.DataGridView()
+        Me.DataGridView1 = Me.dgv_Output
         Me.lbl_ImportStatus = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.btnImport = New System.Windows.Forms.Button()
@@ -365,7 +366,6 @@ Partial Public Class Form1
         '
         'Tt_info
         '
-        Me.Tt_info.BackColor = System.Drawing.Color.Transparent
         Me.Tt_info.IsBalloon = True
         '
         'btnDeleteDef

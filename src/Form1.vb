@@ -173,6 +173,16 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ' Under Mono the grid rebuilds its columns when its handle is made. Making it here keeps
+        ' the column choices that are set before the window is first shown.
+        Dim gridhandle As IntPtr = DataGridView1.Handle
+    End Sub
+
+    ''' <summary>
+    ''' Closing the main window closes the Options window, the main form, which ends the program.
+    ''' </summary>
+    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        form4.Close()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _

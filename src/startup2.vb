@@ -157,7 +157,7 @@ Public Class startup2
 
                 For Each dri As System.IO.FileSystemInfo In diar1.OrderBy(Function(m As FileSystemInfo) m.LastWriteTime)
 
-                    ListBox1.Items.Insert(0, dri.ToString.Remove((dri.ToString.Length - 4), 4))
+                    ListBox1.Items.Insert(0, dri.Name.Remove((dri.Name.Length - 4), 4))
 
                 Next
 

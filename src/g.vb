@@ -1,0 +1,216 @@
+Imports Google.Apis.Calendar.v3
+Imports Google.Apis.Calendar.v3.Data
+
+''' <summary>
+''' The connection to the calendar service, the account's calendars, and the one events table
+''' (calitem, shown through calview) that every window works on.
+''' </summary>
+Public Module g
+
+    ' Setting names.
+    Public Const tag35 As String = "TagSearching"
+    Public Const tag38 As String = "ClearAfterCompletion"
+    ' Both the setting "list only selected calendars" and the column "the event's calendar is selected".
+    Public Const tag52 As String = "CalendarSelected"
+
+    ' Column names of the events table.
+    Public Const tag18 As String = "ID"
+    Public Const tag20 As String = "Sequence"
+    Public Const tag31 As String = "Content"
+    Public Const tag40 As String = "organizer"
+    Public Const tag41 As String = "calendarindex"
+    Public Const tag43 As String = "attendees"
+    Public Const tag44 As String = "Notes Stored"
+    Public Const tag45 As String = "recurrence"
+    Public Const tag46 As String = "created"
+    Public Const tag48 As String = "Calendar Name"
+    Public Const tag50 As String = "updated"
+    Public Const tag53 As String = "hangoutLink"
+
+    Public calTasks As CalendarService
+    Public colors As Colors
+    Public caltitle As String = String.Empty
+    Public calfeedid As String = String.Empty
+    Public groupCalendarNames As New List(Of shelfcalendarTitles2)
+
+    Public calitem As DataTable = GetGroupData()
+    Public calview As DataView = calitem.DefaultView
+    Public tagCalendars As DataTable
+
+    Public cal As String
+    Public calidx As Integer
+    Public caltotal As Integer
+
+    Public AreWeGroup As Boolean = True
+    Public AtLeastOneSupporter As Boolean
+    Public StartWithoutInvitesCheckbox As Boolean
+    Public ClearAfterCompletionCheckbox As Boolean
+    Public StartBackDateCheckbox As Boolean = True
+    Public hidenoninvites As Boolean
+    Public datetimerangeselector1 As Date
+    Public datetimerangeselector2 As Date
+
+    ''' <summary>
+    ''' The "Tag Searching" box's value.
+    ''' </summary>
+    Public ReadOnly Property tagSearchDefault() As Boolean
+        Get
+            Return StartWithoutInvitesCheckbox
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The events table under its other name.
+    ''' </summary>
+    Public ReadOnly Property MAIN() As DataTable
+        Get
+            Return calitem
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens the calendar service and reads the account's calendars, colour palettes and primary
+    ''' calendar. The primary calendar's archive folder is created here.
+    ''' </summary>
+    Public Sub Connect()
+        calTasks = New CalendarService()
+        groupCalendarNames.Clear()
+        For Each entry As CalendarListEntry In calTasks.CalendarList.List().Fetch().Items
+            groupCalendarNames.Add(New shelfcalendarTitles2(entry.Id, entry.Summary, entry.Selected.GetValueOrDefault))
+        Next
+        colors = calTasks.Colors.Get().Fetch()
+        Dim primary As Google.Apis.Calendar.v3.Data.Calendar = calTasks.Calendars.Get("@Primary").Fetch()
+        caltitle = primary.Summary
+        calfeedid = primary.Id
+        calidx = 0
+        My.Computer.FileSystem.CreateDirectory(ArchiveFolder())
+    End Sub
+
+    Private Function ArchiveFolder() As String
+        Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Google Calendar Toolkit\" & MakeSafeFileName(calfeedid)
+    End Function
+
+    Private Sub AddColumn(ByVal table As DataTable, ByVal name As String, ByVal type As Type, ByVal defaultvalue As Object)
+        table.Columns.Add(name, type).DefaultValue = defaultvalue
+    End Sub
+
+    ''' <summary>
+    ''' A new, empty events table with every column the windows read.
+    ''' </summary>
+    Public Function GetGroupData() As DataTable
+        Dim table As New DataTable("calitem")
+        For Each name As String In New String() {tag18, "description", "location", "details", "colorId", "color", tag48, tag40, tag43, tag45, tag53}
+            AddColumn(table, name, GetType(String), String.Empty)
+        Next
+        AddColumn(table, "start", GetType(Date), DBNull.Value)
+        AddColumn(table, "end", GetType(Date), DBNull.Value)
+        AddColumn(table, "allday", GetType(Boolean), False)
+        AddColumn(table, tag46, GetType(Date), DBNull.Value)
+        AddColumn(table, tag50, GetType(Date), DBNull.Value)
+        AddColumn(table, tag20, GetType(Integer), 0)
+        AddColumn(table, tag41, GetType(Integer), -1)
+        AddColumn(table, tag52, GetType(Boolean), False)
+        table.Columns.Add(tag31, GetType(String), "details")
+        table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' The account's calendars, one row each, keyed by the same index column as the events.
+    ''' </summary>
+    Public Function GettagData() As DataTable
+        Dim table As New DataTable("tagCalendars")
+        table.Columns.Add(tag41, GetType(Integer))
+        table.Columns.Add(tag48, GetType(String))
+        table.Columns.Add(tag52, GetType(Boolean))
+        For x As Integer = 0 To groupCalendarNames.Count - 1
+            table.Rows.Add(x, groupCalendarNames.Item(x).Title, groupCalendarNames.Item(x).selected)
+        Next
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' Pulls the events of calendar idx into calitem, only those starting inside the chosen dates
+    ''' unless All Years is chosen, and writes them as that calendar's archive.
+    ''' </summary>
+    Public Sub DataImportListView(ByVal idx As Integer)
+        Dim calendar As shelfcalendarTitles2 = groupCalendarNames.Item(idx)
+        Dim request = calTasks.Events.List(calendar.Id)
+        If StartBackDateCheckbox Then
+            request.TimeMin = datetimerangeselector1.Date
+            request.TimeMax = datetimerangeselector2.Date.AddDays(1)
+        End If
+        Dim archive As DataTable = calitem.Clone()
+        For Each ev As [Event] In request.Fetch().Items
+            Dim row As DataRow = calitem.NewRow()
+            FillRow(row, ev, idx)
+            calitem.Rows.Add(row)
+            archive.ImportRow(row)
+        Next
+        archive.WriteXml(ArchiveFolder() & "\" & MakeSafeFileName(calendar.Title) & ".xml", XmlWriteMode.WriteSchema)
+    End Sub
+
+    ''' <summary>
+    ''' Reads back the archive stored under the file-safe calendar title.
+    ''' </summary>
+    Public Function DataImportListView(ByVal safetitle As String) As DataTable
+        Dim table As New DataTable()
+        table.ReadXml(ArchiveFolder() & "\" & safetitle & ".xml")
+        Return table
+    End Function
+
+    Private Function EventTime(ByVal value As EventDateTime) As Object
+        If value Is Nothing Then Return DBNull.Value
+        If value.DateTime.HasValue Then Return value.DateTime.Value
+        If Not String.IsNullOrEmpty(value.Date) Then Return Date.Parse(value.Date, Globalization.CultureInfo.InvariantCulture)
+        Return DBNull.Value
+    End Function
+
+    Private Sub FillRow(ByVal row As DataRow, ByVal ev As [Event], ByVal idx As Integer)
+        row(tag18) = ev.Id
+        row("description") = If(ev.Summary, String.Empty)
+        row("location") = If(ev.Location, String.Empty)
+        row("details") = If(ev.Description, String.Empty)
+        row("start") = EventTime(ev.Start)
+        row("end") = EventTime(ev.End)
+        row("allday") = ev.Start IsNot Nothing AndAlso Not ev.Start.DateTime.HasValue
+        row("colorId") = If(ev.ColorId, String.Empty)
+        If Not String.IsNullOrEmpty(ev.ColorId) AndAlso colors.Event.ContainsKey(ev.ColorId) Then row("color") = colors.Event(ev.ColorId).Background
+        row(tag48) = groupCalendarNames.Item(idx).Title
+        row(tag41) = idx
+        row(tag52) = groupCalendarNames.Item(idx).selected
+        row(tag20) = ev.Sequence.GetValueOrDefault
+        If ev.Organizer IsNot Nothing Then row(tag40) = ev.Organizer.Email
+        If ev.Attendees IsNot Nothing Then row(tag43) = String.Join(", ", ev.Attendees.Select(Function(at) at.Email))
+        If ev.Recurrence IsNot Nothing Then row(tag45) = String.Join(vbLf, ev.Recurrence)
+        row(tag53) = If(ev.HangoutLink, String.Empty)
+        If ev.Created.HasValue Then row(tag46) = ev.Created.Value
+        If ev.Updated.HasValue Then row(tag50) = ev.Updated.Value
+    End Sub
+
+    ''' <summary>
+    ''' Groups the view by calendar, each calendar's events in start order.
+    ''' </summary>
+    Public Sub SortGroupings()
+        calview.Sort = tag41 & ", start"
+    End Sub
+
+    ''' <summary>
+    ''' Drops every row's original-version backup, so the loaded values are the baseline that
+    ''' later edits are compared with.
+    ''' </summary>
+    Public Sub ClearAllRowBackupContent()
+        calitem.AcceptChanges()
+    End Sub
+
+    ''' <summary>
+    ''' Replaces every character that a Windows or Unix file name cannot hold with "_".
+    ''' </summary>
+    Public Function MakeSafeFileName(ByVal name As String) As String
+        For Each c As Char In IO.Path.GetInvalidFileNameChars().Concat("\/:*?""<>|")
+            name = name.Replace(c, "_"c)
+        Next
+        Return name
+    End Function
+
+End Module
