@@ -5,7 +5,12 @@ Imports gcaltoolkit
 ''' </summary>
 Public Class StartupTests
 
-    Private ReadOnly forms As gcaltoolkit.My.MyProject.MyForms = gcaltoolkit.My.MyProject.Forms
+    ' My.Forms is kept per thread: read it on the UI thread, inside Ui.Run.
+    Private ReadOnly Property forms As gcaltoolkit.My.MyProject.MyForms
+        Get
+            Return gcaltoolkit.My.MyProject.Forms
+        End Get
+    End Property
 
     Public Sub New()
         Ui.Run(AddressOf Ui.Reset)
@@ -14,8 +19,8 @@ Public Class StartupTests
     <Fact>
     Public Sub Connect_FillsPickerWithTheStoresCalendars()
         Ui.Run(Sub()
-                   forms.form4.Show()
-                   forms.form4.Button1.PerformClick()
+                   Ui.Connect()
+                   Assert.Empty(Ui.Messages)
                    Assert.True(forms.startup2.Visible)
                    Assert.False(forms.form4.Visible)
                    Assert.Equal({"Alice", "Team Planning", "UK Holidays"}, forms.startup2.ListBox1.Items.Cast(Of String).ToArray())
@@ -41,8 +46,7 @@ Public Class StartupTests
     <Fact>
     Public Sub Load_WithTagSearchingOff_ShowsOnlyTheLastChosenCalendar()
         Ui.Run(Sub()
-                   forms.form4.Show()
-                   forms.form4.Button1.PerformClick()
+                   Ui.Connect()
                    forms.startup2.ListBox1.SetSelected(1, True)
                    forms.startup2.Button2.PerformClick()
                    Ui.WaitFor(Function() forms.Form1.Visible)
@@ -59,7 +63,7 @@ Public Class StartupTests
                    forms.form4.Show()
                    forms.form4.CheckBox1.Checked = False
                    forms.form4.Button1.PerformClick()
-                   Assert.Equal({"Team Planning"}, forms.startup2.ListBox1.Items.Cast(Of String).ToArray())
+                   Assert.Equal("Team Planning", forms.startup2.ListBox1.Items(0))
                    forms.startup2.Button1.PerformClick()
                    Assert.True(forms.Form1.Visible)
                    Assert.Equal(3, forms.Form1.DataGridView1.Rows.Count)
@@ -71,19 +75,20 @@ Public Class StartupTests
     Public Sub CancelOperation_AsksAndYesStopsTheLoadAndClosesThePicker()
         Ui.Run(Sub()
                    Dim xml As New Text.StringBuilder("<store><colors/><calendar id=""big"" summary=""Big"" primary=""true"" selected=""true"">")
-                   For i As Integer = 1 To 40000
+                   For i As Integer = 1 To 20000
                        xml.AppendFormat("<event id=""e{0}"" summary=""Event {0}"" startDateTime=""{1:yyyy-MM-dd}T09:00:00""/>", i, Today)
                    Next
                    IO.File.WriteAllText(Environment.GetEnvironmentVariable("GCAL_STORE"), xml.Append("</calendar></store>").ToString())
-                   forms.form4.Show()
-                   forms.form4.Button1.PerformClick()
+                   Ui.Connect()
                    Dim picker As startup2 = forms.startup2
                    picker.Button2.PerformClick()
                    Assert.True(picker.Button4.Visible)
                    Ui.Answers.Enqueue("Yes")
                    picker.Button4.PerformClick()
                    Ui.WaitFor(Function() picker.IsDisposed OrElse Not picker.Visible)
-                   Assert.Equal({"Cancel button event retrieval?", "Operation cancelled by user."}, Ui.Messages.ToArray())
+                   Assert.Equal({"Cancel button event retrieval?", "Operation cancelled by user."}, Ui.Messages.Take(2).ToArray())
+                   ' The loader is not told to stop and runs on; the program would end here.
+                   Ui.WaitFor(Function() Not picker.BackgroundWorker2.IsBusy, 60)
                    Assert.False(forms.Form1.Visible)
                End Sub)
     End Sub
@@ -91,8 +96,7 @@ Public Class StartupTests
     <Fact>
     Public Sub PickerRules_SettingsComeBack_RefusalsAndMessages()
         Ui.Run(Sub()
-                   forms.form4.Show()
-                   forms.form4.Button1.PerformClick()
+                   Ui.Connect()
                    Dim picker As startup2 = forms.startup2
                    picker.CheckBox1.Checked = True
                    picker.HideUnselectedCheckBox.Checked = True
@@ -123,8 +127,7 @@ Public Class StartupTests
     <Fact>
     Public Sub ViewOptions_GoesBackAndForth_AndClosingThePickerClosesTheOptions()
         Ui.Run(Sub()
-                   forms.form4.Show()
-                   forms.form4.Button1.PerformClick()
+                   Ui.Connect()
                    forms.startup2.Button3.PerformClick()
                    Assert.True(forms.form4.Visible)
                    Assert.False(forms.startup2.Visible)

@@ -68,7 +68,7 @@ Public Module Ui
         Messages.Clear()
         Answers.Clear()
         Dim shift As Integer = (Today - New Date(2026, 12, 15)).Days
-        Dim xml As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample-store.xml"))
+        Dim xml As String = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "sample-store.xml"))
         xml = Text.RegularExpressions.Regex.Replace(xml, "\d{4}-\d{2}-\d{2}", Function(m) Date.Parse(m.Value).AddDays(shift).ToString("yyyy-MM-dd"))
         Dim path As String = IO.Path.GetTempFileName()
         IO.File.WriteAllText(path, xml)
@@ -78,6 +78,14 @@ Public Module Ui
         gcaltoolkit.My.MySettings.Default.Item(gcaltoolkit.g.tag52) = False
     End Sub
 
+    ''' <summary>Shows the Options window and presses Connect; waits for the picker.</summary>
+    Public Sub Connect()
+        Dim forms = gcaltoolkit.My.MyProject.Forms
+        forms.form4.Show()
+        forms.form4.Button1.PerformClick()
+        WaitFor(Function() forms.startup2.Visible, 5)
+    End Sub
+
     ''' <summary>
     ''' Connects from the Options window and loads the named calendars (all of them when none are
     ''' named) for today plus or minus three months, with Tag Searching on so that every loaded
@@ -85,8 +93,7 @@ Public Module Ui
     ''' </summary>
     Public Function ConnectAndLoad(ByVal ParamArray titles As String()) As gcaltoolkit.Form1
         Dim forms = gcaltoolkit.My.MyProject.Forms
-        forms.form4.Show()
-        forms.form4.Button1.PerformClick()
+        Connect()
         Dim picker As gcaltoolkit.startup2 = forms.startup2
         picker.CheckBox1.Checked = True
         picker.ListBox1.ClearSelected()
