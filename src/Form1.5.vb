@@ -59,7 +59,7 @@ Partial Public Class Form1
         ToolStripStatusLabel7.Text = ((organizerhidden).ToString) + " hidden (" + ((organizerchanged + organizerhidden).ToString) + " updated)"
         ToolStripStatusLabel5.Text = ((guestshidden).ToString) + " hidden (" + ((guestschanged + guestshidden).ToString) + " updated)"
     End Sub
-    Private Sub CancelSyncToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CancelSyncToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CancelSyncToolStripMenuItem.Click
         Dim message, title As String
         Dim style As MsgBoxStyle
         Dim result As MsgBoxResult
@@ -97,7 +97,7 @@ Partial Public Class Form1
         Next
         Return False
     End Function
-    Private Sub DynamicToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DynamicToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DynamicToolStripMenuItem.CheckedChanged
         ' At least one of Dynamic and Start stays checked, so unchecking the last one re-checks
         ' it. The grid is refreshed only while the form is visible.
         If DynamicToolStripMenuItem.Checked = False And StartToolStripMenuItem.Checked = False Then
@@ -107,7 +107,7 @@ Partial Public Class Form1
         End If
         dgv.Focus()
     End Sub
-    Private Sub StartToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StartToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartToolStripMenuItem.CheckedChanged
         If DynamicToolStripMenuItem.Checked = False And StartToolStripMenuItem.Checked = False Then
             StartToolStripMenuItem.Checked = True
         ElseIf Me.Visible Then
@@ -115,7 +115,7 @@ Partial Public Class Form1
         End If
         dgv.Focus()
     End Sub
-    Private Sub EndToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EndToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndToolStripMenuItem.CheckedChanged
         ' At least one of End and Duration stays checked, in the same way as Dynamic and Start.
         If EndToolStripMenuItem.Checked = False And DurationToolStripMenuItem.Checked = False Then
             EndToolStripMenuItem.Checked = True
@@ -124,7 +124,7 @@ Partial Public Class Form1
         End If
         dgv.Focus()
     End Sub
-    Private Sub DurationToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DurationToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DurationToolStripMenuItem.CheckedChanged
         If EndToolStripMenuItem.Checked = False And DurationToolStripMenuItem.Checked = False Then
             DurationToolStripMenuItem.Checked = True
         ElseIf Me.Visible Then
@@ -132,7 +132,7 @@ Partial Public Class Form1
         End If
         dgv.Focus()
     End Sub
-    Private Sub ExportCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportAsCSVToolStripMenuItem.Click
         WriteCSV()
     End Sub
     ''' <summary>
@@ -264,7 +264,7 @@ Partial Public Class Form1
     End Function
 
 
-    Private Sub ShiftDatesToNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShiftDatesToNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShiftDatesToNowToolStripMenuItem.Click
         Try
             ' Flips the setting, saves it to common.properties and mirrors it in the menu check
             ' state.
@@ -281,7 +281,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub EnableTimesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EnableTimesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableTimesToolStripMenuItem.Click
         Try
             gdata.timeish = Not gdata.timeish
             common.properties("combineTimesAndDates") = gdata.timeish
@@ -296,11 +296,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub WriteCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WriteCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteCSVToolStripMenuItem.Click
         WriteCSV()
     End Sub
 
-    Private Sub KeepDurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KeepDurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KeepDurationToolStripMenuItem.Click
         Try
             ' While times and dates are combined the change needs confirmation, and answering No
             ' leaves the setting unchanged.
@@ -338,7 +338,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MoveForwardDaylightToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MoveForwardDaylightToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveForwardDaylightToolStripMenuItem.Click
         moveforwarddaylight()
         ' Changes are committed before the totals are recounted so the counts read the committed
         ' rows.
@@ -346,7 +346,7 @@ Partial Public Class Form1
         updatetotals()
     End Sub
 
-    Private Sub ResetTextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetTextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoVisibleTextEditsToolStripMenuItem.Click
         ' Scroll position and selection are saved before the rows change and restored after
         ' AcceptChanges.
         gdata.forfonttype = dgv.FirstDisplayedScrollingRowIndex
@@ -411,7 +411,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub FindReplaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FindReplaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchReplaceToolStripMenuItem.Click
         gdata.forfonttype = dgv.FirstDisplayedScrollingRowIndex
         SaveSelectedRows()
 
@@ -511,14 +511,14 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub FilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterToolStripMenuItem.Click
         frmAdvancedFilter.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
     End Sub
 
-    Private Sub ShowToolTipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowToolTipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowToolTipsToolStripMenuItem.Click
 
         Try
             ku = Not ku
@@ -541,13 +541,13 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         frmAdvancedFilter.ShowDialog()
 
     End Sub
 
-    Private Sub ReloadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReloadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloadToolStripMenuItem.Click
         gdata.Reload()
     End Sub
 End Class

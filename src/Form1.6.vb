@@ -7,7 +7,7 @@ Partial Public Class Form1
     ''' </summary>
     Private lj As Boolean
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 选择ToolStripMenuItem.Click
         Try
             ' When a.ao is set, the toggle needs a Yes answer. DefaultButton2 makes No the
             ' default, so pressing Enter cancels and nothing changes.
@@ -31,31 +31,31 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub SetCalendarShareSettingsToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub SetCalendarShareSettingsToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SetCalendarShareSettingsToolStripMenuItem.Click
         a.up()
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub IndividualSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem.Click
         f.uz().en().ShowDialog()
     End Sub
 
-    Private Sub ShowToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub ShowToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ShowToolStripMenuItem1.Click
         a.cd()
     End Sub
 
-    Private Sub HideToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub HideToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles HideToolStripMenuItem.Click
         a.ce()
     End Sub
 
-    Private Sub ExitToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub ExitToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ExitToolStripMenuItem.Click
         Close()
     End Sub
 
-    Private Sub CalendarPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub CalendarPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles CalendarPickerToolStripMenuItem.Click
         a.ur()
     End Sub
 
-    Private Sub 隐藏ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 隐藏ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem1.Click
         Try
             ' Only the stored setting and the check mark change here. The grid is not refreshed
             ' and totals are not recounted.
@@ -70,7 +70,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Every eligible row in the grid is toggled, not only the selected ones.
     ''' </summary>
-    Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -117,7 +117,7 @@ Partial Public Class Form1
     ''' This works on the selected rows only. Because the same toggle runs as above, a marked row is
     ''' cleared, but an unmarked selected row gets marked.
     ''' </summary>
-    Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -154,7 +154,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Every eligible row in the grid is toggled, not only the selected ones.
     ''' </summary>
-    Private Sub 隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -194,7 +194,7 @@ Partial Public Class Form1
     ''' This works on the selected rows only. A hidden row is shown again, and an unhidden selected
     ''' row gets hidden.
     ''' </summary>
-    Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -231,7 +231,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This works on the selected rows only. TITLE stays writable just for the length of the loop.
     ''' </summary>
-    Private Sub 永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -277,7 +277,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This runs over every grid row with the same overwrite and mark logic as the delete handlers.
     ''' </summary>
-    Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -321,7 +321,7 @@ Partial Public Class Form1
     ''' Every eligible grid row gets the fixed title, so every one whose original title differs is
     ''' marked deleted.
     ''' </summary>
-    Private Sub 永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -364,7 +364,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This works on the selected rows only, with the same title text as the handler above.
     ''' </summary>
-    Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -404,19 +404,19 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem2_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub IndividualSharingToolStripMenuItem2_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem2.Click
         f.uz().vf().ShowDialog()
     End Sub
 
-    Private Sub SpecialSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub SpecialSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SpecialSharingToolStripMenuItem.Click
         f.uz().vl().ShowDialog()
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub IndividualSharingToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem1.Click
         f.uz().vj().ShowDialog()
     End Sub
 
-    Private Sub EventPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs)
+    Private Sub EventPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles EventPickerToolStripMenuItem.Click
         f.uz().ve().ShowDialog()
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class Form1
     ''' Toggles the showrsvp setting and column ch together. ld must already match the setting,
     ''' which UpdateColumnVisibility ensures.
     ''' </summary>
-    Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
 
         Try
             ' The flag flips first and is saved at once. If the menu or column lookup below
@@ -41,7 +41,7 @@ Partial Public Class Form1
     ''' Same pattern as MenuItem35_Click for showrsvp_eventonly and column cj. The flag and setting
     ''' change before the column lookup.
     ''' </summary>
-    Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
 
         Try
             li = Not li
@@ -62,7 +62,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showeventidinfull and column bk.
     ''' </summary>
-    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
 
         Try
             lf = Not lf
@@ -83,7 +83,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showcolor and column ce.
     ''' </summary>
-    Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
 
         Try
             lh = Not lh
@@ -103,7 +103,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showcolor_eventonly and column cg.
     ''' </summary>
-    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         Try
             lg = Not lg
             My.Settings("showcolor_eventonly") = lg
@@ -122,7 +122,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showcalendarid and column bl.
     ''' </summary>
-    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
 
         Try
             le = Not le
@@ -144,7 +144,7 @@ Partial Public Class Form1
     ''' Turns every detail column on at once. It sets the menu checks, columns and settings
     ''' directly, then reloads the flags to match.
     ''' </summary>
-    Private Sub MenuItem47_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem47_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem47.Click
         MenuItem23.CheckState = Windows.Forms.CheckState.Checked
         MenuItem24.CheckState = Windows.Forms.CheckState.Checked
         MenuItem25.CheckState = Windows.Forms.CheckState.Checked
@@ -202,7 +202,7 @@ Partial Public Class Form1
     ''' Turns the detail columns off. It sets the menus, columns and settings it lists, then reloads
     ''' the flags to match.
     ''' </summary>
-    Private Sub MenuItem48_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem48_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
 
         MenuItem23.CheckState = Windows.Forms.CheckState.Unchecked
         MenuItem24.CheckState = Windows.Forms.CheckState.Unchecked
@@ -255,7 +255,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showrecurrence and column bn.
     ''' </summary>
-    Private Sub MenuItem19_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
 
         Try
             kz = Not kz
@@ -276,7 +276,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showlastmodified and column bo.
     ''' </summary>
-    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
 
         Try
             la = Not la
@@ -297,7 +297,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showorganizer and column ca.
     ''' </summary>
-    Private Sub MenuItem30_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem30_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
 
         Try
             lb = Not lb
@@ -318,7 +318,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showcreated and column cm.
     ''' </summary>
-    Private Sub MenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
 
         Try
             kv = Not kv
@@ -339,7 +339,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern for showreadstatus and column ci.
     ''' </summary>
-    Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
 
         Try
             lc = Not lc
@@ -616,7 +616,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.Load, Me.FormClosing
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
 
         ' Only Shift is tested, so Ctrl or Alt with Delete or Backspace still takes the plain
         ' delete. Delete and Backspace always act alike.

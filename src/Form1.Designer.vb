@@ -1073,6 +1073,260 @@ Partial Public Class Form1
         '
         'Form1
         '
+        '
+        'Main window: grid, tooltip and worker names, menus, status strip and filter button
+        '
+        Me.dgv = Me.dgv_Output
+        Me.agendadata = Me.dgv_Output
+        Me.ToolTip1 = Me.Tt_info
+        Me.BackgroundWorker1 = Me.bgw_creater
+        Me.ll = New List(Of Integer)
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportAsCSVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WriteCSVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReloadToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CancelSyncToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.IndividualSharingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SpecialSharingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SetCalendarShareSettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SharingToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.CalendarPickerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UndoVisibleTextEditsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SearchReplaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FilterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ApplyColourToVisibleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EventPickerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IndividualSharingToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MarksToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.标记为不在同步ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.撤消标记为不在同步ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.隐藏ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.撤消隐藏ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.永久删除这些事件ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.撤消永久删除这些事件ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.永久删除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.撤消永久删除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShowToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HideToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.选择ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ColumnsToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.MenuItem23 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem24 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem25 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem26 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem19 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem30 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem15 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem35 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem32 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem34 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem37 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem36 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem38 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem47 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem48 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DynamicToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EndToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TimesToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.EnableTimesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KeepDurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShiftDatesToNowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MoveForwardDaylightToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShowToolTipsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.隐藏ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem39 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem28 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IndividualSharingToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem14 = Me.ShowToolTipsToolStripMenuItem
+        Me.MenuItem33 = Me.KeepDurationToolStripMenuItem
+        Me.MenuItem29 = Me.隐藏ToolStripMenuItem1
+        Me.MenuItem40 = Me.ShiftDatesToNowToolStripMenuItem
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.ToolStripStatusLabel4 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel5 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel6 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel7 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel8 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel9 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.ToolStripMenuItem2, Me.OptionsToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExportAsCSVToolStripMenuItem, Me.WriteCSVToolStripMenuItem, Me.ReloadToolStripMenuItem, Me.CancelSyncToolStripMenuItem, Me.FileToolStripSeparator, Me.IndividualSharingToolStripMenuItem, Me.SpecialSharingToolStripMenuItem, Me.SetCalendarShareSettingsToolStripMenuItem, Me.SharingToolStripSeparator, Me.CalendarPickerToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoVisibleTextEditsToolStripMenuItem, Me.SearchReplaceToolStripMenuItem, Me.FilterToolStripMenuItem, Me.ApplyColourToVisibleToolStripMenuItem, Me.EventPickerToolStripMenuItem, Me.IndividualSharingToolStripMenuItem1, Me.MarksToolStripSeparator, Me.标记为不在同步ToolStripMenuItem1, Me.撤消标记为不在同步ToolStripMenuItem1, Me.隐藏ToolStripMenuItem, Me.撤消隐藏ToolStripMenuItem, Me.永久删除这些事件ToolStripMenuItem, Me.撤消永久删除这些事件ToolStripMenuItem, Me.永久删除ToolStripMenuItem, Me.撤消永久删除ToolStripMenuItem})
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowToolStripMenuItem1, Me.HideToolStripMenuItem, Me.选择ToolStripMenuItem, Me.ColumnsToolStripSeparator, Me.MenuItem23, Me.MenuItem24, Me.MenuItem25, Me.MenuItem26, Me.MenuItem19, Me.MenuItem6, Me.MenuItem30, Me.MenuItem15, Me.MenuItem35, Me.MenuItem32, Me.MenuItem34, Me.MenuItem37, Me.MenuItem36, Me.MenuItem38, Me.MenuItem47, Me.MenuItem48})
+        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DynamicToolStripMenuItem, Me.StartToolStripMenuItem, Me.EndToolStripMenuItem, Me.DurationToolStripMenuItem, Me.TimesToolStripSeparator, Me.EnableTimesToolStripMenuItem, Me.KeepDurationToolStripMenuItem, Me.ShiftDatesToNowToolStripMenuItem, Me.MoveForwardDaylightToolStripMenuItem})
+        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowToolTipsToolStripMenuItem, Me.隐藏ToolStripMenuItem1, Me.MenuItem39, Me.MenuItem28, Me.IndividualSharingToolStripMenuItem2})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Text = "File"
+        Me.ExportAsCSVToolStripMenuItem.Name = "ExportAsCSVToolStripMenuItem"
+        Me.ExportAsCSVToolStripMenuItem.Text = "Export as CSV"
+        Me.WriteCSVToolStripMenuItem.Name = "WriteCSVToolStripMenuItem"
+        Me.WriteCSVToolStripMenuItem.Text = "Write CSV"
+        Me.ReloadToolStripMenuItem.Name = "ReloadToolStripMenuItem"
+        Me.ReloadToolStripMenuItem.Text = "Reload"
+        Me.CancelSyncToolStripMenuItem.Name = "CancelSyncToolStripMenuItem"
+        Me.CancelSyncToolStripMenuItem.Text = "Cancel sync"
+        Me.FileToolStripSeparator.Name = "FileToolStripSeparator"
+        Me.IndividualSharingToolStripMenuItem.Name = "IndividualSharingToolStripMenuItem"
+        Me.IndividualSharingToolStripMenuItem.Text = "Individual sharing"
+        Me.SpecialSharingToolStripMenuItem.Name = "SpecialSharingToolStripMenuItem"
+        Me.SpecialSharingToolStripMenuItem.Text = "Special sharing"
+        Me.SetCalendarShareSettingsToolStripMenuItem.Name = "SetCalendarShareSettingsToolStripMenuItem"
+        Me.SetCalendarShareSettingsToolStripMenuItem.Text = "Set calendar share settings"
+        Me.SharingToolStripSeparator.Name = "SharingToolStripSeparator"
+        Me.CalendarPickerToolStripMenuItem.Name = "CalendarPickerToolStripMenuItem"
+        Me.CalendarPickerToolStripMenuItem.Text = "Calendar picker"
+        Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
+        Me.ExitToolStripMenuItem.Text = "Exit"
+        Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
+        Me.EditToolStripMenuItem.Text = "Edit"
+        Me.UndoVisibleTextEditsToolStripMenuItem.Name = "UndoVisibleTextEditsToolStripMenuItem"
+        Me.UndoVisibleTextEditsToolStripMenuItem.Text = "Undo visible text edits"
+        Me.SearchReplaceToolStripMenuItem.Name = "SearchReplaceToolStripMenuItem"
+        Me.SearchReplaceToolStripMenuItem.Text = "Search and replace"
+        Me.FilterToolStripMenuItem.Name = "FilterToolStripMenuItem"
+        Me.FilterToolStripMenuItem.Text = "Filter"
+        Me.ApplyColourToVisibleToolStripMenuItem.Name = "ApplyColourToVisibleToolStripMenuItem"
+        Me.ApplyColourToVisibleToolStripMenuItem.Text = "Apply colour to visible"
+        Me.EventPickerToolStripMenuItem.Name = "EventPickerToolStripMenuItem"
+        Me.EventPickerToolStripMenuItem.Text = "Event picker"
+        Me.IndividualSharingToolStripMenuItem1.Name = "IndividualSharingToolStripMenuItem1"
+        Me.IndividualSharingToolStripMenuItem1.Text = "Individual sharing"
+        Me.MarksToolStripSeparator.Name = "MarksToolStripSeparator"
+        Me.标记为不在同步ToolStripMenuItem1.Name = "标记为不在同步ToolStripMenuItem1"
+        Me.标记为不在同步ToolStripMenuItem1.Text = "Mark as not in sync"
+        Me.撤消标记为不在同步ToolStripMenuItem1.Name = "撤消标记为不在同步ToolStripMenuItem1"
+        Me.撤消标记为不在同步ToolStripMenuItem1.Text = "Undo mark as not in sync"
+        Me.隐藏ToolStripMenuItem.Name = "隐藏ToolStripMenuItem"
+        Me.隐藏ToolStripMenuItem.Text = "Hide"
+        Me.撤消隐藏ToolStripMenuItem.Name = "撤消隐藏ToolStripMenuItem"
+        Me.撤消隐藏ToolStripMenuItem.Text = "Undo hide"
+        Me.永久删除这些事件ToolStripMenuItem.Name = "永久删除这些事件ToolStripMenuItem"
+        Me.永久删除这些事件ToolStripMenuItem.Text = "Permanently delete these events"
+        Me.撤消永久删除这些事件ToolStripMenuItem.Name = "撤消永久删除这些事件ToolStripMenuItem"
+        Me.撤消永久删除这些事件ToolStripMenuItem.Text = "Undo permanently delete these events"
+        Me.永久删除ToolStripMenuItem.Name = "永久删除ToolStripMenuItem"
+        Me.永久删除ToolStripMenuItem.Text = "Permanently delete"
+        Me.撤消永久删除ToolStripMenuItem.Name = "撤消永久删除ToolStripMenuItem"
+        Me.撤消永久删除ToolStripMenuItem.Text = "Undo permanently delete"
+        Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
+        Me.ViewToolStripMenuItem.Text = "View"
+        Me.ShowToolStripMenuItem1.Name = "ShowToolStripMenuItem1"
+        Me.ShowToolStripMenuItem1.Text = "Show hidden events"
+        Me.HideToolStripMenuItem.Name = "HideToolStripMenuItem"
+        Me.HideToolStripMenuItem.Text = "Hide hidden events"
+        Me.选择ToolStripMenuItem.Name = "选择ToolStripMenuItem"
+        Me.选择ToolStripMenuItem.Text = "Show private"
+        Me.ColumnsToolStripSeparator.Name = "ColumnsToolStripSeparator"
+        Me.MenuItem23.Name = "MenuItem23"
+        Me.MenuItem23.Text = "Created"
+        Me.MenuItem24.Name = "MenuItem24"
+        Me.MenuItem24.Text = "Event iterator id"
+        Me.MenuItem25.Name = "MenuItem25"
+        Me.MenuItem25.Text = "Event identifier"
+        Me.MenuItem26.Name = "MenuItem26"
+        Me.MenuItem26.Text = "Not end time"
+        Me.MenuItem19.Name = "MenuItem19"
+        Me.MenuItem19.Text = "Recurrence"
+        Me.MenuItem6.Name = "MenuItem6"
+        Me.MenuItem6.Text = "Last modified"
+        Me.MenuItem30.Name = "MenuItem30"
+        Me.MenuItem30.Text = "Organizer"
+        Me.MenuItem15.Name = "MenuItem15"
+        Me.MenuItem15.Text = "Read status"
+        Me.MenuItem35.Name = "MenuItem35"
+        Me.MenuItem35.Text = "RSVP"
+        Me.MenuItem32.Name = "MenuItem32"
+        Me.MenuItem32.Text = "Calendar id"
+        Me.MenuItem34.Name = "MenuItem34"
+        Me.MenuItem34.Text = "Event id in full"
+        Me.MenuItem37.Name = "MenuItem37"
+        Me.MenuItem37.Text = "Colour (event only)"
+        Me.MenuItem36.Name = "MenuItem36"
+        Me.MenuItem36.Text = "Colour"
+        Me.MenuItem38.Name = "MenuItem38"
+        Me.MenuItem38.Text = "RSVP (event only)"
+        Me.MenuItem47.Name = "MenuItem47"
+        Me.MenuItem47.Text = "Show all"
+        Me.MenuItem48.Name = "MenuItem48"
+        Me.MenuItem48.Text = "Hide all"
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "Times"
+        Me.DynamicToolStripMenuItem.Name = "DynamicToolStripMenuItem"
+        Me.DynamicToolStripMenuItem.Text = "Dynamic"
+        Me.StartToolStripMenuItem.Name = "StartToolStripMenuItem"
+        Me.StartToolStripMenuItem.Text = "Start"
+        Me.EndToolStripMenuItem.Name = "EndToolStripMenuItem"
+        Me.EndToolStripMenuItem.Text = "End"
+        Me.DurationToolStripMenuItem.Name = "DurationToolStripMenuItem"
+        Me.DurationToolStripMenuItem.Text = "Duration"
+        Me.TimesToolStripSeparator.Name = "TimesToolStripSeparator"
+        Me.EnableTimesToolStripMenuItem.Name = "EnableTimesToolStripMenuItem"
+        Me.EnableTimesToolStripMenuItem.Text = "Enable times"
+        Me.KeepDurationToolStripMenuItem.Name = "KeepDurationToolStripMenuItem"
+        Me.KeepDurationToolStripMenuItem.Text = "Keep duration"
+        Me.ShiftDatesToNowToolStripMenuItem.Name = "ShiftDatesToNowToolStripMenuItem"
+        Me.ShiftDatesToNowToolStripMenuItem.Text = "Shift dates to now"
+        Me.MoveForwardDaylightToolStripMenuItem.Name = "MoveForwardDaylightToolStripMenuItem"
+        Me.MoveForwardDaylightToolStripMenuItem.Text = "Move forward daylight"
+        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
+        Me.OptionsToolStripMenuItem.Text = "Options"
+        Me.ShowToolTipsToolStripMenuItem.Name = "ShowToolTipsToolStripMenuItem"
+        Me.ShowToolTipsToolStripMenuItem.Text = "Show tooltips"
+        Me.隐藏ToolStripMenuItem1.Name = "隐藏ToolStripMenuItem1"
+        Me.隐藏ToolStripMenuItem1.Text = "Hide in sync"
+        Me.MenuItem39.Name = "MenuItem39"
+        Me.MenuItem39.Text = "Auto export"
+        Me.MenuItem28.Name = "MenuItem28"
+        Me.MenuItem28.Text = "Full event sync"
+        Me.IndividualSharingToolStripMenuItem2.Name = "IndividualSharingToolStripMenuItem2"
+        Me.IndividualSharingToolStripMenuItem2.Text = "Individual sharing"
+        Me.DynamicToolStripMenuItem.CheckOnClick = True
+        Me.StartToolStripMenuItem.CheckOnClick = True
+        Me.EndToolStripMenuItem.CheckOnClick = True
+        Me.DurationToolStripMenuItem.CheckOnClick = True
+        Me.StartToolStripMenuItem.Checked = True
+        Me.EndToolStripMenuItem.Checked = True
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel4, Me.ToolStripStatusLabel5, Me.ToolStripStatusLabel6, Me.ToolStripStatusLabel7, Me.ToolStripStatusLabel8, Me.ToolStripStatusLabel9})
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.StatusStrip1.ShowItemToolTips = True
+        Me.ToolStripStatusLabel4.Name = "ToolStripStatusLabel4"
+        Me.ToolStripStatusLabel4.ToolTipText = "Hidden events"
+        Me.ToolStripStatusLabel5.Name = "ToolStripStatusLabel5"
+        Me.ToolStripStatusLabel5.ToolTipText = "Guests can modify"
+        Me.ToolStripStatusLabel6.Name = "ToolStripStatusLabel6"
+        Me.ToolStripStatusLabel6.ToolTipText = "Events on-screen"
+        Me.ToolStripStatusLabel7.Name = "ToolStripStatusLabel7"
+        Me.ToolStripStatusLabel7.ToolTipText = "Organizer is self"
+        Me.ToolStripStatusLabel8.Name = "ToolStripStatusLabel8"
+        Me.ToolStripStatusLabel8.ToolTipText = "Events changed"
+        Me.ToolStripStatusLabel9.Name = "ToolStripStatusLabel9"
+        Me.ToolStripStatusLabel9.ToolTipText = "Marked for deletion"
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Button1.Location = New System.Drawing.Point(5, 136)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(122, 22)
+        Me.Button1.Text = "Filter"
+        Me.Button1.UseVisualStyleBackColor = False
+        Me.Panel2.Size = New System.Drawing.Size(1015, 337)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.KeyPreview = True
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackgroundImage = CType(resources.GetObject(StringTable.GetText(-1880876914)), System.Drawing.Image)
@@ -1223,5 +1477,73 @@ Partial Public Class Form1
     Friend WithEvents tsm_opendatafromfolder As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BrowseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BrowseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dgv As System.Windows.Forms.DataGridView
+    Friend WithEvents agendadata As System.Windows.Forms.DataGridView
+    Friend WithEvents WriteCSVToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReloadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CancelSyncToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents IndividualSharingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpecialSharingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetCalendarShareSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SharingToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CalendarPickerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FilterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EventPickerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndividualSharingToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarksToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 标记为不在同步ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 撤消标记为不在同步ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 隐藏ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 撤消隐藏ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 永久删除这些事件ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 撤消永久删除这些事件ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 永久删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 撤消永久删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 选择ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColumnsToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem23 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem24 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem30 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem35 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem37 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem36 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem38 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem47 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem48 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DynamicToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EndToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimesToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EnableTimesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KeepDurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShiftDatesToNowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveForwardDaylightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowToolTipsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 隐藏ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem39 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem28 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndividualSharingToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem29 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem40 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel5 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel6 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel7 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel8 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel9 As System.Windows.Forms.ToolStripStatusLabel
 
 End Class

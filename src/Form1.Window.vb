@@ -1,0 +1,184 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' When the grid is bound to the loaded events: the saved flags are read, the columns and
+    ''' check marks follow them, and the time columns and totals are worked out.
+    ''' </summary>
+    Private Sub DataGridView1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.DataSourceChanged
+        If DataGridView1.DataSource Is Nothing OrElse Not DataGridView1.Columns.Contains("ch") Then Return
+        ku = CBool(common.properties("showToolTips"))
+        lk = CBool(common.properties("shiftDatesToNowToolStripMenuItem"))
+        lm = CBool(common.properties("keepDuration"))
+        gdata.timeish = CBool(common.properties("combineTimesAndDates"))
+        lj = CBool(d.ci()("HideInSync"))
+        a.bz = CBool(d.ci()("ShowPrivate"))
+        lo = Not DataGridView1.ReadOnly
+        a.filtertext = String.Empty
+        gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.tag41))).Distinct().ToList()
+
+        UpdateColumnVisibility()
+        UpdateColumns()
+        UpdateCheckMenus()
+        If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
+        If gdata.timeish Then EnableTimesToolStripMenuItem.CheckState = CheckState.Checked Else EnableTimesToolStripMenuItem.CheckState = CheckState.Unchecked
+
+        For i As Integer = 0 To gdata.shortcolumns.GetUpperBound(0)
+            DataGridView1.Columns(gdata.shortcolumns(i, 0)).HeaderText = gdata.shortcolumns(i, 1)
+        Next
+        For Each name As String In gdata.internalcolumns
+            DataGridView1.Columns(name).Visible = False
+        Next
+        DataGridView1.Columns("TITLE").ReadOnly = True
+        RefreshTimeColumns()
+        updatetotals()
+    End Sub
+
+    ''' <summary>
+    ''' The picker binds and filters the grid before it shows this window; the window's own row
+    ''' filter (private events, hidden rows) is applied over it then.
+    ''' </summary>
+    Private Sub Form1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible AndAlso DataGridView1.DataSource IsNot Nothing AndAlso DataGridView1.DataSource Is g.calview Then a.um()
+    End Sub
+
+    ''' <summary>
+    ''' Works out each event's start from now (dynamic) and its duration, and shows the time
+    ''' columns whose items are checked.
+    ''' </summary>
+    Friend Sub RefreshTimeColumns()
+        For Each row As DataRow In gdata.dt.Rows
+            If IsDBNull(row("start")) Then Continue For
+            row("dynamic") = TimeText(CDate(row("start")) - Now, True)
+            If Not IsDBNull(row("end")) Then row("duration") = TimeText(CDate(row("end")) - CDate(row("start")), False)
+        Next
+        gdata.dt.AcceptChanges()
+        DataGridView1.Columns("dynamic").Visible = DynamicToolStripMenuItem.Checked
+        DataGridView1.Columns("start").Visible = StartToolStripMenuItem.Checked
+        DataGridView1.Columns("end").Visible = EndToolStripMenuItem.Checked
+        DataGridView1.Columns("duration").Visible = DurationToolStripMenuItem.Checked
+    End Sub
+
+    ''' <summary>
+    ''' A span as days, hours and minutes, for example "2d 01:30"; a dynamic one reads "in ..."
+    ''' or "... ago".
+    ''' </summary>
+    Private Function TimeText(ByVal span As TimeSpan, ByVal dynamic As Boolean) As String
+        Dim text As String = If(span.Duration.Days > 0, span.Duration.Days & "d ", String.Empty) & span.Duration.ToString("hh\:mm")
+        If Not dynamic Then Return text
+        Return If(span < TimeSpan.Zero, text & " ago", "in " & text)
+    End Function
+
+    ''' <summary>
+    ''' The data rows behind the grid rows, taken first so that edits cannot move them while they
+    ''' are walked.
+    ''' </summary>
+    Private Function BoundRows(ByVal rows As IEnumerable) As List(Of DataRow)
+        Return rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView).Row).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Moves the visible timed events one hour forward, as when the clocks go forward; all-day
+    ''' events, hidden rows and modified rows are left as they are.
+    ''' </summary>
+    Private Sub moveforwarddaylight()
+        For Each row As DataRow In BoundRows(DataGridView1.Rows)
+            If row("selected") = False And row("rowdirty") = False And row("allday") = False And Not IsDBNull(row("start")) Then
+                row("start") = CDate(row("start")).AddHours(1)
+                If Not IsDBNull(row("end")) Then row("end") = CDate(row("end")).AddHours(1)
+                row("pushup times") = True : row("StimeChg") = True : row("EtimeChg") = True
+                row("changedSchema") = "datachanged" : row("rowproxy") = False
+            End If
+        Next
+        RefreshTimeColumns()
+    End Sub
+
+    ''' <summary>
+    ''' Delete: marks the selected rows deleted, as Permanently delete does; past, done and pending
+    ''' rows are left alone.
+    ''' </summary>
+    Private Sub DeleteSelectedRows()
+        If DataGridView1.SelectedRows.Count = 0 Then Return
+        a.am = DataGridView1.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        For Each row As DataRow In BoundRows(DataGridView1.SelectedRows)
+            If row("PAST") = False And row("DONE") = False And row("PENDING") = False Then
+                row("deleted") = True : row("BACKCOLOR") = "WhiteSmoke" : row("SELECT") = False
+            End If
+        Next
+        gdata.dt.AcceptChanges()
+        DataGridView1.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : updatetotals()
+    End Sub
+
+    ''' <summary>
+    ''' Shift+Delete: takes the selected rows out of the loaded events.
+    ''' </summary>
+    Private Sub ShiftDeleteSelectedRows()
+        For Each row As DataRow In BoundRows(DataGridView1.SelectedRows)
+            row.Delete()
+        Next
+        gdata.dt.AcceptChanges()
+        DataGridView1.ClearSelection()
+        updatetotals()
+    End Sub
+
+    ''' <summary>
+    ''' Edit use on: the grid's cells can be edited.
+    ''' </summary>
+    Private Sub EnableEditUse()
+        DataGridView1.ReadOnly = False
+        lo = True
+    End Sub
+
+    ''' <summary>
+    ''' Edit use off: the grid is read-only, and keys work on its rows only.
+    ''' </summary>
+    Private Sub DisableEditUse()
+        DataGridView1.EndEdit()
+        DataGridView1.ReadOnly = True
+        lo = False
+    End Sub
+
+    Private Sub ApplyColourToVisibleToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyColourToVisibleToolStripMenuItem.Click
+        colours.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Same pattern as MenuItem35_Click for showeventiteratorid and column cb.
+    ''' </summary>
+    Private Sub MenuItem24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
+        Try
+            kw = Not kw
+            My.Settings("showeventiteratorid") = kw
+            If kw Then MenuItem24.CheckState = Windows.Forms.CheckState.Checked Else MenuItem24.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("cb").Visible = kw
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same pattern for showeventidentifier and column co.
+    ''' </summary>
+    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
+        Try
+            kx = Not kx
+            My.Settings("showeventidentifier") = kx
+            If kx Then MenuItem25.CheckState = Windows.Forms.CheckState.Checked Else MenuItem25.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("co").Visible = kx
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Same pattern for shownotendtime and column cq.
+    ''' </summary>
+    Private Sub MenuItem26_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
+        Try
+            ky = Not ky
+            My.Settings("shownotendtime") = ky
+            If ky Then MenuItem26.CheckState = Windows.Forms.CheckState.Checked Else MenuItem26.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("cq").Visible = ky
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Class

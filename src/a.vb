@@ -1,0 +1,132 @@
+Imports Google.Apis.Calendar.v3.Data
+
+''' <summary>
+''' The main window's row filter, its Show private flag, the loaded calendar's share settings and
+''' the way back to the calendar picker.
+''' </summary>
+Public Module a
+
+    ' Private events are shown (the ShowPrivate setting).
+    Public bz As Boolean
+    ' Show private asks before it changes.
+    Public ao As Boolean = True
+    ' The grid's first shown row, kept while rows are marked.
+    Public am As Integer
+    ' Rows marked HIDDEN are shown (Show) or left out (Hide).
+    Public hiddenshown As Boolean = True
+    ' The filter window's condition, or empty.
+    Public filtertext As String = String.Empty
+
+    ''' <summary>
+    ''' The events table under the name the marks use.
+    ''' </summary>
+    Public ReadOnly Property ai() As DataTable
+        Get
+            Return g.calitem
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Re-applies the row filter: the one calendar shown while Tag Searching is off, rows marked
+    ''' hidden, private events and the filter window's condition.
+    ''' </summary>
+    Public Sub um()
+        Dim parts As New List(Of String)
+        If g.tagSearchDefault = False Then parts.Add(g.tag41 & " = '" & g.calidx & "'")
+        If Not hiddenshown Then parts.Add("HIDDEN = False")
+        If Not bz Then parts.Add("visibility <> 'private'")
+        If filtertext <> String.Empty Then parts.Add(filtertext)
+        g.calview.RowFilter = String.Join(" AND ", parts)
+    End Sub
+
+    ''' <summary>
+    ''' SetCalendarShareSettings: shows who the loaded calendar is shared with and makes it public
+    ''' (Yes) or not public (No).
+    ''' </summary>
+    Public Sub up()
+        Try
+            Dim calendar As shelfcalendarTitles2 = g.groupCalendarNames.Item(g.calidx)
+            Dim rules As IList(Of AclRule) = g.calTasks.Acl.List(calendar.Id).Fetch().Items
+            Dim message As String = "Shared with: " & String.Join(", ", rules.Select(Function(r) r.Id & " (" & r.Role & ")")) & vbCrLf & vbCrLf & "Make """ & calendar.Title & """ public, so that anyone can see its events?"
+            Select Case MsgBox(message, MsgBoxStyle.YesNoCancel, "Set calendar share settings")
+                Case MsgBoxResult.Yes
+                    g.calTasks.Acl.Insert(New AclRule With {.Role = "reader", .Scope = New AclRuleScope With {.Type = "default"}}, calendar.Id).Fetch()
+                Case MsgBoxResult.No
+                    If rules.Any(Function(r) r.Id = "default") Then g.calTasks.Acl.Delete(calendar.Id, "default").Fetch()
+            End Select
+        Catch ex As Exception
+            MsgBox("Error changing the calendar's share settings: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Show: rows marked hidden are shown again.
+    ''' </summary>
+    Public Sub cd()
+        hiddenshown = True
+        um()
+    End Sub
+
+    ''' <summary>
+    ''' Hide: rows marked hidden are left out.
+    ''' </summary>
+    Public Sub ce()
+        hiddenshown = False
+        um()
+    End Sub
+
+    ''' <summary>
+    ''' Back to the calendar picker.
+    ''' </summary>
+    Public Sub ur()
+        f2.Hide()
+        startup2.Show()
+    End Sub
+
+End Module
+
+''' <summary>
+''' The settings store under the name the marks use.
+''' </summary>
+Public Module d
+
+    Friend Function ci() As My.MySettings
+        Return My.Settings
+    End Function
+
+End Module
+
+''' <summary>
+''' The main window's sharing and event picking windows.
+''' </summary>
+Public Module f
+
+    Public Function uz() As uzwindows
+        Return New uzwindows
+    End Function
+
+    Public Class uzwindows
+
+        Public Function en() As IndividualSharing
+            Return My.Forms.IndividualSharing
+        End Function
+
+        Public Function vf() As IndividualSharing
+            Return My.Forms.IndividualSharing
+        End Function
+
+        Public Function vj() As IndividualSharing
+            Return My.Forms.IndividualSharing
+        End Function
+
+        Public Function vl() As SpecialSharing
+            Return My.Forms.SpecialSharing
+        End Function
+
+        Public Function ve() As EventPicker
+            Return My.Forms.EventPicker
+        End Function
+
+    End Class
+
+End Module
