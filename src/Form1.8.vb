@@ -217,6 +217,7 @@ Partial Public Class Form1
         MenuItem37.CheckState = Windows.Forms.CheckState.Unchecked
         MenuItem36.CheckState = Windows.Forms.CheckState.Unchecked
         MenuItem38.CheckState = Windows.Forms.CheckState.Unchecked
+        MenuItem15.CheckState = Windows.Forms.CheckState.Unchecked
 
         DataGridView1.Columns("cm").Visible = False
         DataGridView1.Columns("cb").Visible = False
@@ -231,6 +232,7 @@ Partial Public Class Form1
         DataGridView1.Columns("cg").Visible = False
         DataGridView1.Columns("ce").Visible = False
         DataGridView1.Columns("cj").Visible = False
+        DataGridView1.Columns("ci").Visible = False
 
         My.Settings("showcreated") = False
         My.Settings("showeventiteratorid") = False
@@ -245,6 +247,7 @@ Partial Public Class Form1
         My.Settings("showcolor_eventonly") = False
         My.Settings("showcolor") = False
         My.Settings("showrsvp_eventonly") = False
+        My.Settings("showreadstatus") = False
 
         ' This is the same reload as in the show-all handler. Afterwards the next click on any of
         ' these toggles starts from False and shows its column.

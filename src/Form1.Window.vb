@@ -14,6 +14,9 @@ Partial Public Class Form1
         lj = CBool(d.ci()("HideInSync"))
         a.bz = CBool(d.ci()("ShowPrivate"))
         lo = Not DataGridView1.ReadOnly
+        ' Under Mono a cell being edited writes its old text back over the row whenever the rows
+        ' are committed, so a cell is edited from a keystroke or F2 rather than on entering it.
+        DataGridView1.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         a.filtertext = String.Empty
         gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.tag41))).Distinct().ToList()
 
@@ -113,7 +116,9 @@ Partial Public Class Form1
     ''' Shift+Delete: takes the selected rows out of the loaded events.
     ''' </summary>
     Private Sub ShiftDeleteSelectedRows()
-        For Each row As DataRow In BoundRows(DataGridView1.SelectedRows)
+        Dim rows As List(Of DataRow) = BoundRows(DataGridView1.SelectedRows)
+        DataGridView1.CurrentCell = Nothing
+        For Each row As DataRow In rows
             row.Delete()
         Next
         gdata.dt.AcceptChanges()

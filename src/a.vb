@@ -12,7 +12,7 @@ Public Module a
     Public ao As Boolean = True
     ' The grid's first shown row, kept while rows are marked.
     Public am As Integer
-    ' Rows marked HIDDEN are shown (Show) or left out (Hide).
+    ' Rows marked HIDDEN are shown (Show) or left out of the grid (Hide).
     Public hiddenshown As Boolean = True
     ' The filter window's condition, or empty.
     Public filtertext As String = String.Empty
@@ -27,16 +27,30 @@ Public Module a
     End Property
 
     ''' <summary>
-    ''' Re-applies the row filter: the one calendar shown while Tag Searching is off, rows marked
-    ''' hidden, private events and the filter window's condition.
+    ''' Re-applies the row filter: the one calendar shown while Tag Searching is off, private
+    ''' events and the filter window's condition; rows marked hidden stay left out under Hide.
     ''' </summary>
     Public Sub um()
         Dim parts As New List(Of String)
         If g.tagSearchDefault = False Then parts.Add(g.tag41 & " = '" & g.calidx & "'")
-        If Not hiddenshown Then parts.Add("HIDDEN = False")
         If Not bz Then parts.Add("visibility <> 'private'")
         If filtertext <> String.Empty Then parts.Add(filtertext)
+        ' Under Mono a grid left with no rows keeps its old current cell and then misses the
+        ' rows that come back, so the current cell is let go first.
+        f2.DataGridView1.CurrentCell = Nothing
         g.calview.RowFilter = String.Join(" AND ", parts)
+        ShowHidden()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the grid's rows marked hidden, or leaves them out (and out of the selection).
+    ''' </summary>
+    Private Sub ShowHidden()
+        f2.DataGridView1.CurrentCell = Nothing
+        For Each row As DataGridViewRow In f2.DataGridView1.Rows
+            row.Visible = hiddenshown OrElse CType(row.DataBoundItem, DataRowView)("HIDDEN") = False
+            If Not row.Visible Then row.Selected = False
+        Next
     End Sub
 
     ''' <summary>
@@ -64,7 +78,7 @@ Public Module a
     ''' </summary>
     Public Sub cd()
         hiddenshown = True
-        um()
+        ShowHidden()
     End Sub
 
     ''' <summary>
@@ -72,7 +86,7 @@ Public Module a
     ''' </summary>
     Public Sub ce()
         hiddenshown = False
-        um()
+        ShowHidden()
     End Sub
 
     ''' <summary>

@@ -105,6 +105,7 @@ Public Module gdata
     ''' </summary>
     Public Sub Reload()
         Try
+            f2.DataGridView1.CurrentCell = Nothing
             g.calitem.Clear()
             For Each idx As Integer In loadedcalendars
                 g.DataImportListView(idx)

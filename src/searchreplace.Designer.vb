@@ -123,10 +123,6 @@ Partial Class searchreplace
         Me.ToolTip2.SetToolTip(Me.Button2, "Close this window.")
         Me.Button2.UseVisualStyleBackColor = False
         '
-        'ToolTip2
-        '
-        Me.ToolTip2.BackColor = System.Drawing.Color.Transparent
-        '
         'prefixsuffixCB
         '
         Me.prefixsuffixCB.FormattingEnabled = True
