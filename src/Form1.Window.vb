@@ -97,11 +97,18 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Keys typed into a cell or another box edit that text; only the grid's own keys work on rows.
+    ''' </summary>
+    Private Function KeysOnRows() As Boolean
+        Return DataGridView1.ContainsFocus AndAlso Not DataGridView1.IsCurrentCellInEditMode
+    End Function
+
+    ''' <summary>
     ''' Delete: marks the selected rows deleted, as Permanently delete does; past, done and pending
     ''' rows are left alone.
     ''' </summary>
     Private Sub DeleteSelectedRows()
-        If DataGridView1.SelectedRows.Count = 0 Then Return
+        If Not KeysOnRows() OrElse DataGridView1.SelectedRows.Count = 0 Then Return
         a.am = DataGridView1.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
         For Each row As DataRow In BoundRows(DataGridView1.SelectedRows)
             If row("PAST") = False And row("DONE") = False And row("PENDING") = False Then
@@ -116,6 +123,7 @@ Partial Public Class Form1
     ''' Shift+Delete: takes the selected rows out of the loaded events.
     ''' </summary>
     Private Sub ShiftDeleteSelectedRows()
+        If Not KeysOnRows() Then Return
         Dim rows As List(Of DataRow) = BoundRows(DataGridView1.SelectedRows)
         DataGridView1.CurrentCell = Nothing
         For Each row As DataRow In rows
