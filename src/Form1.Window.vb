@@ -39,10 +39,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The picker binds and filters the grid before it shows this window; the window's own row
-    ''' filter (private events, hidden rows) is applied over it then.
+    ''' filter (private events, hidden rows) is applied over it then, and the columns fill the
+    ''' window's width.
     ''' </summary>
     Private Sub Form1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        If Me.Visible AndAlso DataGridView1.DataSource IsNot Nothing AndAlso DataGridView1.DataSource Is g.calview Then a.um()
+        If Not Me.Visible OrElse DataGridView1.DataSource Is Nothing OrElse DataGridView1.DataSource IsNot g.calview Then Return
+        a.um()
+        DataGridView1.PerformLayout()
     End Sub
 
     ''' <summary>
