@@ -7,24 +7,25 @@ Imports Google.Apis.Calendar.v3.Data
 Public Class IndividualSharing
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents RulesListBox As New ListBox With {.Location = New Point(12, 12), .Size = New Size(420, 108)}
-    Friend WithEvents ScopeComboBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(12, 128), .Size = New Size(80, 21), .Visible = False}
-    Friend WithEvents WhoTextBox As New TextBox With {.Location = New Point(12, 128), .Size = New Size(290, 20)}
-    Friend WithEvents RoleComboBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(312, 128), .Size = New Size(120, 21)}
-    Friend WithEvents ShareButton As New Button With {.Text = "Share", .Location = New Point(130, 160), .Size = New Size(90, 23)}
-    Friend WithEvents RemoveButton As New Button With {.Text = "Remove", .Location = New Point(236, 160), .Size = New Size(90, 23)}
-    Friend WithEvents CloseButton As New Button With {.Text = "Close", .Location = New Point(342, 160), .Size = New Size(90, 23)}
+    Friend WithEvents RulesListBox As New ListBox With {.Location = New Point(12, 12), .Size = New Size(420, 95)}
+    Friend WhoLabel As New Label With {.Text = "Share with (email):", .Location = New Point(12, 114), .AutoSize = True}
+    Friend WithEvents ScopeComboBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(12, 134), .Size = New Size(80, 21), .Visible = False}
+    Friend WithEvents WhoTextBox As New TextBox With {.Location = New Point(12, 134), .Size = New Size(290, 20)}
+    Friend WithEvents RoleComboBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(312, 134), .Size = New Size(120, 21)}
+    Friend WithEvents ShareButton As New Button With {.Text = "Share", .Location = New Point(130, 166), .Size = New Size(90, 23)}
+    Friend WithEvents RemoveButton As New Button With {.Text = "Remove", .Location = New Point(236, 166), .Size = New Size(90, 23)}
+    Friend WithEvents CloseButton As New Button With {.Text = "Close", .Location = New Point(342, 166), .Size = New Size(90, 23)}
     Private rules As IList(Of AclRule) = New List(Of AclRule)
 
     Public Sub New()
         Text = "Individual sharing"
         FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
-        ClientSize = New Size(444, 194)
+        ClientSize = New Size(444, 200)
         ScopeComboBox.Items.Add("user")
         ScopeComboBox.SelectedIndex = 0
         RoleComboBox.Items.AddRange(New Object() {"freeBusyReader", "reader", "writer", "owner"})
         RoleComboBox.SelectedIndex = 1
-        Controls.AddRange(New Control() {RulesListBox, ScopeComboBox, WhoTextBox, RoleComboBox, ShareButton, RemoveButton, CloseButton})
+        Controls.AddRange(New Control() {RulesListBox, WhoLabel, ScopeComboBox, WhoTextBox, RoleComboBox, ShareButton, RemoveButton, CloseButton})
         CancelButton = CloseButton
     End Sub
 
@@ -98,7 +99,8 @@ Public Class SpecialSharing
         ScopeComboBox.Items.AddRange(New Object() {"group", "domain", "default"})
         ScopeComboBox.SelectedIndex = 0
         ScopeComboBox.Visible = True
-        WhoTextBox.Location = New Point(100, 128)
+        WhoLabel.Text = "Share with (a group's email, a domain, or no one for everyone):"
+        WhoTextBox.Location = New Point(100, 134)
         WhoTextBox.Width = 202
     End Sub
 
