@@ -1006,6 +1006,56 @@ Partial Public Class Form1
         Me.bgw_creater.WorkerReportsProgress = True
         Me.bgw_creater.WorkerSupportsCancellation = True
         '
+        'RemindersToolStripMenuItem
+        '
+        Me.ResultGridView = Me.DataGridView1
+        Me.RemindersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ApplyDefaultReminderToHighlightedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ApplyDefaultReminderToVisibleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteRemindersFromHighlightedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteRemindersFromVisibleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClearRemindersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RecalculateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FillNotCheckedReminderstoolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FillNotCheckedHourstoolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FillNotCheckedDefaulttoolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FillNotCheckedMinutestoolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReadOnlyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NotReadOnlyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReminderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SelectedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RemindersToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApplyDefaultReminderToHighlightedToolStripMenuItem, Me.ApplyDefaultReminderToVisibleToolStripMenuItem, Me.DeleteRemindersFromHighlightedToolStripMenuItem, Me.DeleteRemindersFromVisibleToolStripMenuItem, Me.ClearRemindersToolStripMenuItem, Me.RecalculateToolStripMenuItem, Me.FillNotCheckedReminderstoolStripMenuItem, Me.FillNotCheckedHourstoolStripMenuItem, Me.FillNotCheckedDefaulttoolStripMenuItem, Me.FillNotCheckedMinutestoolStripMenuItem, Me.ReadOnlyToolStripMenuItem, Me.NotReadOnlyToolStripMenuItem, Me.ReminderToolStripMenuItem, Me.SelectedToolStripMenuItem})
+        Me.RemindersToolStripMenuItem.Text = "Reminders"
+        Me.ApplyDefaultReminderToHighlightedToolStripMenuItem.Text = "Apply Default Reminder To Highlighted"
+        Me.ApplyDefaultReminderToVisibleToolStripMenuItem.Text = "Apply Default Reminder To Visible"
+        Me.DeleteRemindersFromHighlightedToolStripMenuItem.Text = "Delete Reminders From Highlighted"
+        Me.DeleteRemindersFromVisibleToolStripMenuItem.Text = "Delete Reminders From Visible"
+        Me.ClearRemindersToolStripMenuItem.Text = "Clear Reminders"
+        Me.RecalculateToolStripMenuItem.Text = "Recalculate"
+        Me.FillNotCheckedReminderstoolStripMenuItem.Text = "Fill Not Checked Reminders"
+        Me.FillNotCheckedHourstoolStripMenuItem.Text = "Fill Not Checked Hours"
+        Me.FillNotCheckedDefaulttoolStripMenuItem.Text = "Fill Not Checked Default"
+        Me.FillNotCheckedMinutestoolStripMenuItem.Text = "Fill Not Checked Minutes"
+        Me.ReadOnlyToolStripMenuItem.Text = "Read Only"
+        Me.NotReadOnlyToolStripMenuItem.Text = "Not Read Only"
+        Me.ReminderToolStripMenuItem.Text = "Reminder"
+        Me.SelectedToolStripMenuItem.Text = "Selected"
+        AddHandler Me.ApplyDefaultReminderToHighlightedToolStripMenuItem.Click, AddressOf Me.SelectedWithRemindersToolStripMenuItem_Click
+        AddHandler Me.ApplyDefaultReminderToVisibleToolStripMenuItem.Click, AddressOf Me.NoSelectedWithRemindersToolStripMenuItem_Click
+        AddHandler Me.DeleteRemindersFromHighlightedToolStripMenuItem.Click, AddressOf Me.SelectedNoRemindersToolStripMenuItem_Click
+        AddHandler Me.DeleteRemindersFromVisibleToolStripMenuItem.Click, AddressOf Me.NoSelectedNoRemindersToolStripMenuItem_Click
+        AddHandler Me.ClearRemindersToolStripMenuItem.Click, AddressOf Me.ClearRemindersToolStripMenuItem_Click
+        AddHandler Me.RecalculateToolStripMenuItem.Click, AddressOf Me.RecalculateToolStripMenuItem_Click
+        AddHandler Me.FillNotCheckedReminderstoolStripMenuItem.Click, AddressOf Me.FillNotCheckedReminderstoolStripMenuItem_Click
+        AddHandler Me.FillNotCheckedHourstoolStripMenuItem.Click, AddressOf Me.FillNotCheckedHourstoolStripMenuItem_Click
+        AddHandler Me.FillNotCheckedDefaulttoolStripMenuItem.Click, AddressOf Me.FillNotCheckedDefaulttoolStripMenuItem_Click
+        AddHandler Me.FillNotCheckedMinutestoolStripMenuItem.Click, AddressOf Me.FillNotCheckedMinutestoolStripMenuItem_Click
+        AddHandler Me.ReadOnlyToolStripMenuItem.Click, AddressOf Me.ReadOnlyToolStripMenuItem_Click
+        AddHandler Me.NotReadOnlyToolStripMenuItem.Click, AddressOf Me.NotReadOnlyToolStripMenuItem_Click
+        AddHandler Me.ReminderToolStripMenuItem.Click, AddressOf Me.ReminderToolStripMenuItem_Click
+        AddHandler Me.SelectedToolStripMenuItem.Click, AddressOf Me.SelectedToolStripMenuItem_Click
+        Me.MenuStrip1.Items.Add(Me.RemindersToolStripMenuItem)
+        '
         'Label10
         '
         Me.Label10.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -1120,6 +1170,18 @@ Partial Public Class Form1
     Friend WithEvents dgv_Output As System.Windows.Forms.DataGridView
     Friend WithEvents lbl_ImportStatus As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend ResultGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents RemindersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearRemindersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RecalculateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FillNotCheckedReminderstoolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FillNotCheckedHourstoolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FillNotCheckedDefaulttoolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FillNotCheckedMinutestoolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReadOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NotReadOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReminderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnImport As System.Windows.Forms.Button
     Friend WithEvents progStatus As System.Windows.Forms.ProgressBar
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
