@@ -111,6 +111,7 @@ Public Module g
         AddColumn(table, tag41, GetType(Integer), -1)
         AddColumn(table, tag52, GetType(Boolean), False)
         gdata.AddColumns(table)
+        AddReminderColumns(table)
         table.Columns.Add(tag31, GetType(String), "details")
         table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
         Return table
@@ -188,6 +189,7 @@ Public Module g
         If ev.Created.HasValue Then row(tag46) = ev.Created.Value
         If ev.Updated.HasValue Then row(tag50) = ev.Updated.Value
         gdata.FillColumns(row, ev, idx)
+        FillReminders(row, ev, idx)
     End Sub
 
     ''' <summary>
