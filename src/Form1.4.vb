@@ -252,12 +252,12 @@ Partial Public Class Form1
         'Do WORK
         Try
             ' The three flags are read when the work begins, so they must be set before the worker
-            ' starts. Any exception from UpdateRows is caught here, so it never reaches the
-            ' completed handler as e.Error.
+            ' starts. Any exception from UpdateRows is thrown on, so it reaches the completed
+            ' handler as e.Error.
             Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
             UpdateRows(worker, e, loadcalendarevents, downloadspreadsheets, publishtofusion)
         Catch bgex As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -1019,6 +1019,68 @@ Partial Public Class Form1
         Me.Label10.Text = StringTable.GetText(-1880873262)
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
+        'ToolStrip1
+        '
+        Me.TimeSheet_DataGridView = Me.DataGridView1
+        Me.ToolProgressBar = Me.progStatus
+        Me.Inputs_GroupBox = Me.GroupBox1
+        Me.StartDate_DateTimePicker = Me.dtp_StartDate
+        Me.EndDate_DateTimePicker = Me.lbl_NewEventDateCount
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.AddRows_ToolStripButton = New System.Windows.Forms.ToolStripButton("Add Rows")
+        Me.EditDuration_ToolStripButton = New System.Windows.Forms.ToolStripButton("Edit Duration")
+        Me.GoLast_ToolStripButton = New System.Windows.Forms.ToolStripButton("Go Last")
+        Me.SaveChanges_ToolStripButton = New System.Windows.Forms.ToolStripButton("Save Changes")
+        Me.UseCustomerSource_ToolStripButton = New System.Windows.Forms.ToolStripButton("Use Customer Source")
+        Me.UpdateChanges_ToolStripButton = New System.Windows.Forms.ToolStripButton("Update Changes")
+        Me.PublishToFusion_ToolStripButton = New System.Windows.Forms.ToolStripButton("Publish To Fusion")
+        Me.MoveToEnd_ToolStripButton = New System.Windows.Forms.ToolStripButton("Move To End")
+        Me.AdHoc_ToolStripButton = New System.Windows.Forms.ToolStripButton("Ad Hoc")
+        Me.MarkAsCharged_ToolStripButton = New System.Windows.Forms.ToolStripButton("Mark As Charged")
+        Me.ReinstatePreviousCharge_ToolStripButton = New System.Windows.Forms.ToolStripButton("Reinstate Previous Charge")
+        Me.RemoveRows_ToolStripButton = New System.Windows.Forms.ToolStripButton("Remove Rows")
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddRows_ToolStripButton, Me.EditDuration_ToolStripButton, Me.GoLast_ToolStripButton, Me.SaveChanges_ToolStripButton, Me.UseCustomerSource_ToolStripButton, Me.UpdateChanges_ToolStripButton, Me.PublishToFusion_ToolStripButton, Me.MoveToEnd_ToolStripButton, Me.AdHoc_ToolStripButton, Me.MarkAsCharged_ToolStripButton, Me.ReinstatePreviousCharge_ToolStripButton, Me.RemoveRows_ToolStripButton})
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.dgv_Output.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel2.Controls.Add(Me.ToolStrip1)
+        AddHandler Me.TimeSheet_DataGridView.CellPainting, AddressOf Me.TimeSheet_DataGridView_CellPainting
+        AddHandler Me.StartDate_DateTimePicker.ValueChanged, AddressOf Me.StartDate_DateTimePicker_ValueChanged
+        AddHandler Me.EndDate_DateTimePicker.ValueChanged, AddressOf Me.EndDate_DateTimePicker_ValueChanged
+        AddHandler Me.bgw_creater.DoWork, AddressOf Me.Frmreporter_DoWork
+        AddHandler Me.bgw_creater.ProgressChanged, AddressOf Me.Frmreporter_ProgressChanged
+        AddHandler Me.bgw_creater.RunWorkerCompleted, AddressOf Me.Frmreporter_RunWorkerCompleted
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox1.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBox1.Location = New System.Drawing.Point(830, 92)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(183, 17)
+        Me.CheckBox1.Text = "Preview"
+        AddHandler Me.CheckBox1.CheckedChanged, AddressOf Me.CheckBox1_CheckedChanged
+        Me.Controls.Add(Me.CheckBox1)
+        '
+        'ReLoadTimeSheet_Button
+        '
+        Me.ReLoadTimeSheet_Button = New System.Windows.Forms.Button()
+        Me.ReLoadTimeSheet_Button.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ReLoadTimeSheet_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ReLoadTimeSheet_Button.Location = New System.Drawing.Point(828, 112)
+        Me.ReLoadTimeSheet_Button.Name = "ReLoadTimeSheet_Button"
+        Me.ReLoadTimeSheet_Button.Size = New System.Drawing.Size(185, 25)
+        Me.ReLoadTimeSheet_Button.Text = "Reload Time Sheet"
+        Me.Controls.Add(Me.ReLoadTimeSheet_Button)
+        '
+        'SpinningImage_Gif_PictureBox
+        '
+        Me.SpinningImage_Gif_PictureBox = New System.Windows.Forms.PictureBox()
+        Me.SpinningImage_Gif_PictureBox.Location = New System.Drawing.Point(428, 90)
+        Me.SpinningImage_Gif_PictureBox.Name = "SpinningImage_Gif_PictureBox"
+        Me.SpinningImage_Gif_PictureBox.Size = New System.Drawing.Size(32, 32)
+        Me.SpinningImage_Gif_PictureBox.Visible = False
+        Me.Controls.Add(Me.SpinningImage_Gif_PictureBox)
+        '
         'Panel3
         '
         Me.Panel3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -1128,6 +1190,27 @@ Partial Public Class Form1
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents ofdMain As System.Windows.Forms.OpenFileDialog
     Friend WithEvents txt_NewEventName As System.Windows.Forms.TextBox
+    Friend WithEvents TimeSheet_DataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents Inputs_GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents StartDate_DateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents EndDate_DateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents AddRows_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents EditDuration_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GoLast_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveChanges_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UseCustomerSource_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UpdateChanges_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PublishToFusion_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MoveToEnd_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AdHoc_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MarkAsCharged_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ReinstatePreviousCharge_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RemoveRows_ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ReLoadTimeSheet_Button As System.Windows.Forms.Button
+    Friend WithEvents SpinningImage_Gif_PictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents btnAddEvent As System.Windows.Forms.Button
     Friend WithEvents cmb_NewEventCalendar As System.Windows.Forms.ComboBox
     Friend WithEvents btnDeleteDefined As System.Windows.Forms.Button

@@ -110,6 +110,7 @@ Public Module g
         AddColumn(table, tag20, GetType(Integer), 0)
         AddColumn(table, tag41, GetType(Integer), -1)
         AddColumn(table, tag52, GetType(Boolean), False)
+        timesheet.AddTimeSheetColumns(table)
         table.Columns.Add(tag31, GetType(String), "details")
         table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
         Return table
