@@ -59,7 +59,11 @@ Partial Public Class Form1
     ''' the fresh ones, and a calendar the worker did not reach keeps the rows it had.
     ''' </summary>
     Private Sub addrowstotimesheet()
+        ' The view shows no rows while they are replaced, so the grid (under Mono it follows
+        ' single row changes badly) rebuilds its rows once, when they are back.
+        TimeSheet_DataGridView.EndEdit()
         TimeSheet_DataGridView.CurrentCell = Nothing
+        TimeSheetView.RowStateFilter = DataViewRowState.None
         For Each idx As Integer In pulledcalendars
             For Each row As DataRow In TimeSheetTable.Select(g.tag41 & " = " & idx)
                 TimeSheetTable.Rows.Remove(row)
@@ -68,7 +72,7 @@ Partial Public Class Form1
         For Each row As DataRow In pulledrows.Rows
             TimeSheetTable.ImportRow(row)
         Next
-        CType(BindingContext(TimeSheetView), CurrencyManager).Refresh()
+        TimeSheetView.RowStateFilter = DataViewRowState.CurrentRows
     End Sub
 
 End Class

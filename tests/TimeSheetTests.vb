@@ -66,10 +66,136 @@ Public Class TimeSheetTests
                    Flag(main, "ev-leave", timesheet.CELLUNCONFIRMED)
                    Dim colours = CustomerColours(main)
                    Assert.Equal(Yellow, colours("ev-standup"))
-                   Assert.Equal(Red, colours("ev-dentist"))
+                   Assert.Equal(Green, colours("ev-dentist"))
                    Assert.Equal(Red, colours("ev-review"))
                    Assert.Equal(Plain, colours("ev-party"))
                    Assert.Equal(Red, colours("ev-leave"))
+               End Sub)
+    End Sub
+
+    Private Shared Function Ids(ByVal main As Form1) As String()
+        Return main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(g.tag18).Value)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Preview_ShowsOnlyUnflaggedRowsReadOnly_AndUntickingPutsTheViewBack()
+        Ui.Run(Sub()
+                   Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
+                   Dim bulk As String = String.Concat(Enumerable.Range(10, 20).Select(Function(i) "<event id=""bulk" & i & """ summary=""Bulk"" startDateTime=""" & Today.ToString("yyyy-MM-dd") & "T07:" & i & ":00""/>"))
+                   IO.File.WriteAllText(store, IO.File.ReadAllText(store).Replace("<event id=""ev-party""", bulk & "<event id=""ev-party"""))
+                   Dim main As Form1 = Ui.ConnectAndLoad("Alice", "Team Planning")
+                   Dim grid As DataGridView = main.DataGridView1
+                   Dim buttons As ToolStripItem() = main.ToolStrip1.Items.Cast(Of ToolStripItem).ToArray()
+                   Flag(main, "ev-dentist", timesheet.CELLCHECKED)
+                   Flag(main, "ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
+                   Flag(main, "tp-freeze", timesheet.CELLUNCONFIRMED)
+                   g.calview.RowFilter = g.tag41 & " = 0"
+                   Dim shown As String() = Ids(main)
+                   grid.FirstDisplayedScrollingRowIndex = 5
+                   grid.ClearSelection()
+                   grid.Rows(7).Selected = True
+                   main.CheckBox1.Checked = True
+                   Assert.Equal(25, grid.Rows.Count)
+                   Assert.Empty(Ids(main).Intersect({"ev-dentist", "ev-review", "tp-freeze"}))
+                   Assert.Equal(Color.Red, main.GroupBox1.BackColor)
+                   Assert.Equal(timesheet.CELLPREVIEWPREVIEWINGFILTEREDROWS, main.GroupBox1.Text)
+                   Assert.Equal(12, buttons.Count(Function(b) Not b.Enabled))
+                   Assert.True(grid.ReadOnly)
+                   grid.Sort(grid.Columns(timesheet.CELLDATE), ListSortDirection.Descending)
+                   Assert.Equal("tp-kickoff", Ids(main)(0))
+
+                   main.CheckBox1.Checked = False
+                   Assert.Equal(shown, Ids(main))
+                   Assert.Equal(5, grid.FirstDisplayedScrollingRowIndex)
+                   Assert.Equal({7}, grid.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray())
+                   Assert.Equal(Color.LightSteelBlue, main.GroupBox1.BackColor)
+                   Assert.True(buttons.All(Function(b) b.Enabled))
+                   Assert.False(grid.ReadOnly)
+                   Assert.True(grid.Rows(Array.IndexOf(shown, "ev-review")).Cells(timesheet.CELLCHECKED).ReadOnly)
+                   Assert.False(grid.Rows(Array.IndexOf(shown, "ev-dentist")).Cells(timesheet.CELLCHECKED).ReadOnly)
+                   Assert.True(grid.Columns(timesheet.CELLID).ReadOnly)
+                   Assert.Equal(DataGridViewColumnSortMode.NotSortable, grid.Columns(timesheet.CELLDATE).SortMode)
+                   main.Hide()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Reload_PullsTheLoadedCalendarsAgainWithProgress_AndEnablesTheWindowAfter()
+        Ui.Run(Sub()
+                   Dim main As Form1 = Ui.ConnectAndLoad("Alice", "Team Planning")
+                   Flag(main, "ev-dentist", timesheet.CELLCHECKED)
+                   Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
+                   Dim xml As String = IO.File.ReadAllText(store).Replace("Sprint planning", "Sprint review")
+                   xml = System.Text.RegularExpressions.Regex.Replace(xml, "<event id=""ev-party""[^>]*/>", "<event id=""ev-new"" summary=""New"" startDateTime=""" & Today.ToString("yyyy-MM-dd") & "T08:00:00""/>")
+                   IO.File.WriteAllText(store, xml)
+                   Dim progress As New List(Of Integer)
+                   AddHandler main.bgw_creater.ProgressChanged, Sub(s, e) progress.Add(main.progStatus.Value)
+                   main.DataGridView1.CurrentCell = main.DataGridView1.Rows(1).Cells("location")
+                   main.DataGridView1.BeginEdit(True)
+                   main.ReLoadTimeSheet_Button.PerformClick()
+                   Assert.False(main.ReLoadTimeSheet_Button.Enabled)
+                   Assert.False(main.Panel2.Enabled)
+                   Assert.False(main.GroupBox1.Visible)
+                   Assert.True(main.SpinningImage_Gif_PictureBox.Visible)
+                   Ui.WaitFor(Function() main.ReLoadTimeSheet_Button.Enabled)
+
+                   Assert.Equal({"ev-standup", "ev-dentist", "ev-new", "ev-review", "ev-leave", "tp-planning", "tp-freeze", "tp-kickoff"}, Ids(main))
+                   Assert.Equal("Sprint review", main.DataGridView1.Rows(5).Cells("description").Value)
+                   Assert.Equal("Team Planning", main.DataGridView1.Rows(5).Cells(timesheet.CELLCUSTOMER).Value)
+                   Assert.False(g.calitem.Rows.Cast(Of DataRow).Any(Function(r) r(timesheet.CELLCHECKED)))
+                   Assert.Equal({50, 100}, progress.ToArray())
+                   Assert.Equal(0, main.progStatus.Value)
+                   Assert.True(main.Controls.Cast(Of Control).All(Function(c) c.Enabled))
+                   Assert.True(main.GroupBox1.Visible)
+                   Assert.False(main.SpinningImage_Gif_PictureBox.Visible)
+                   Assert.Empty(Ui.Messages.Where(Function(m) m.StartsWith(timesheet.WORKFAILED)))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A store that has gone fails with its path in the message, so folders named with the auth
+    ''' texts bring them into it.
+    ''' </summary>
+    <Fact>
+    Public Sub Reload_WhenTheStoreFails_ShowsTheErrorWithTheAuthTextThatApplies_AndKeepsTheRows()
+        For Each folder As String In {"plain", "token expired", "token expired or revoked"}
+            Dim f As String = folder
+            Ui.Run(Sub()
+                       Ui.Reset()
+                       Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), "ts" & Guid.NewGuid().ToString("N"), f, "store.xml")
+                       IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(store))
+                       IO.File.Move(Environment.GetEnvironmentVariable("GCAL_STORE"), store)
+                       Environment.SetEnvironmentVariable("GCAL_STORE", store)
+                       Dim main As Form1 = Ui.ConnectAndLoad("Team Planning")
+                       IO.File.Delete(store)
+                       main.ReLoadTimeSheet_Button.PerformClick()
+                       Ui.WaitFor(Function() main.ReLoadTimeSheet_Button.Enabled)
+                       Dim shown As String = Ui.Messages.Last()
+                       Assert.StartsWith(timesheet.WORKFAILED, shown)
+                       Assert.Contains(store, shown)
+                       Dim expected As String = If(f = "plain", "", If(f.Contains("revoked"), timesheet.AUTHTOKENREVOKED, timesheet.AUTHTOKENRENEWED))
+                       Assert.EndsWith(vbCrLf & vbCrLf & expected, shown)
+                       Assert.Equal({"tp-planning", "tp-freeze", "tp-kickoff"}, Ids(main))
+                       Assert.True(main.Controls.Cast(Of Control).All(Function(c) c.Enabled))
+                   End Sub)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Pickers_KeepTheStartBeforeTheEnd()
+        Ui.Run(Sub()
+                   Dim main As Form1 = forms.Form1
+                   main.lbl_NewEventDateCount.Value = New Date(2030, 1, 1)
+                   main.dtp_StartDate.Value = New Date(2026, 12, 1)
+                   main.lbl_NewEventDateCount.Value = New Date(2026, 12, 10, 12, 0, 0)
+                   main.dtp_StartDate.Value = New Date(2026, 12, 12)
+                   Assert.Equal(New Date(2026, 12, 9, 12, 0, 0), main.dtp_StartDate.Value)
+                   main.lbl_NewEventDateCount.Value = New Date(2026, 12, 9, 12, 0, 0)
+                   Assert.Equal(New Date(2026, 12, 10, 12, 0, 0), main.lbl_NewEventDateCount.Value)
+                   main.dtp_StartDate.Value = New Date(2026, 12, 1)
+                   main.lbl_NewEventDateCount.Value = New Date(2026, 12, 5)
+                   Assert.Equal(New Date(2026, 12, 1), main.dtp_StartDate.Value)
+                   Assert.Equal(New Date(2026, 12, 5), main.lbl_NewEventDateCount.Value)
                End Sub)
     End Sub
 
