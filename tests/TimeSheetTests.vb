@@ -14,8 +14,8 @@ Public Class TimeSheetTests
         Ui.Run(AddressOf Ui.Reset)
     End Sub
 
-    ''' <summary>Sets the named flags of the grid row with the given event id.</summary>
-    Private Shared Sub Flag(ByVal main As Form1, ByVal id As String, ByVal ParamArray names As String())
+    ''' <summary>Sets the named flags of the event's row, as ticking them in the grid does.</summary>
+    Private Shared Sub Flag(ByVal id As String, ByVal ParamArray names As String())
         Dim row As DataRow = g.calitem.Select(g.tag18 & " = '" & id & "'")(0)
         For Each name As String In names
             row(name) = True
@@ -46,8 +46,8 @@ Public Class TimeSheetTests
     Public Sub CustomerCells_ShowTheStatusOfTheirRowsFlags()
         Ui.Run(Sub()
                    Dim main As Form1 = Ui.ConnectAndLoad("Alice")
-                   Flag(main, "ev-dentist", timesheet.CELLCHECKED)
-                   Flag(main, "ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
+                   Flag("ev-dentist", timesheet.CELLCHECKED)
+                   Flag("ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
                    Dim colours = CustomerColours(main)
                    Assert.Equal(Red, colours("ev-dentist"))
                    Assert.Equal(Green, colours("ev-review"))
@@ -59,11 +59,11 @@ Public Class TimeSheetTests
     Public Sub PaintingRules_PlannedStatusesPaintOverRed_AndOnContractUncheckedRowsStayPlain()
         Ui.Run(Sub()
                    Dim main As Form1 = Ui.ConnectAndLoad("Alice")
-                   Flag(main, "ev-standup", timesheet.CELLUNCONFIRMED, timesheet.CELLPLANNEDBUTNOTCONFIRMED)
-                   Flag(main, "ev-dentist", timesheet.CELLPLANNEDANDCONFIRMED, timesheet.CELLDONEANDVERIFIED)
-                   Flag(main, "ev-review", timesheet.CELLPLANNEDANDCONFIRMED, timesheet.CELLCHECKED)
-                   Flag(main, "ev-party", timesheet.CELLONCONTRACT, timesheet.CELLISONCONTRACTSTARTED, timesheet.CELLUNCONFIRMED)
-                   Flag(main, "ev-leave", timesheet.CELLUNCONFIRMED)
+                   Flag("ev-standup", timesheet.CELLUNCONFIRMED, timesheet.CELLPLANNEDBUTNOTCONFIRMED)
+                   Flag("ev-dentist", timesheet.CELLPLANNEDANDCONFIRMED, timesheet.CELLDONEANDVERIFIED)
+                   Flag("ev-review", timesheet.CELLPLANNEDANDCONFIRMED, timesheet.CELLCHECKED)
+                   Flag("ev-party", timesheet.CELLONCONTRACT, timesheet.CELLISONCONTRACTSTARTED, timesheet.CELLUNCONFIRMED)
+                   Flag("ev-leave", timesheet.CELLUNCONFIRMED)
                    Dim colours = CustomerColours(main)
                    Assert.Equal(Yellow, colours("ev-standup"))
                    Assert.Equal(Green, colours("ev-dentist"))
@@ -86,9 +86,9 @@ Public Class TimeSheetTests
                    Dim main As Form1 = Ui.ConnectAndLoad("Alice", "Team Planning")
                    Dim grid As DataGridView = main.DataGridView1
                    Dim buttons As ToolStripItem() = main.ToolStrip1.Items.Cast(Of ToolStripItem).ToArray()
-                   Flag(main, "ev-dentist", timesheet.CELLCHECKED)
-                   Flag(main, "ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
-                   Flag(main, "tp-freeze", timesheet.CELLUNCONFIRMED)
+                   Flag("ev-dentist", timesheet.CELLCHECKED)
+                   Flag("ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
+                   Flag("tp-freeze", timesheet.CELLUNCONFIRMED)
                    g.calview.RowFilter = g.tag41 & " = 0"
                    Dim shown As String() = Ids(main)
                    grid.FirstDisplayedScrollingRowIndex = 5
@@ -123,7 +123,7 @@ Public Class TimeSheetTests
     Public Sub Reload_PullsTheLoadedCalendarsAgainWithProgress_AndEnablesTheWindowAfter()
         Ui.Run(Sub()
                    Dim main As Form1 = Ui.ConnectAndLoad("Alice", "Team Planning")
-                   Flag(main, "ev-dentist", timesheet.CELLCHECKED)
+                   Flag("ev-dentist", timesheet.CELLCHECKED)
                    Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
                    Dim xml As String = IO.File.ReadAllText(store).Replace("Sprint planning", "Sprint review")
                    xml = System.Text.RegularExpressions.Regex.Replace(xml, "<event id=""ev-party""[^>]*/>", "<event id=""ev-new"" summary=""New"" startDateTime=""" & Today.ToString("yyyy-MM-dd") & "T08:00:00""/>")
