@@ -112,6 +112,7 @@ Public Module g
         AddColumn(table, tag52, GetType(Boolean), False)
         gdata.AddColumns(table)
         AddReminderColumns(table)
+        timesheet.AddTimeSheetColumns(table)
         table.Columns.Add(tag31, GetType(String), "details")
         table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
         Return table
