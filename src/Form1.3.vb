@@ -11,11 +11,12 @@ Partial Public Class Form1
     ''' is edited. Indexes are used directly, so the event must come from a data cell, not a
     ''' header.
     ''' </summary>
-    Private Sub DGVstudentstasks_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Me.VisibleChanged
+    Private Sub DGVstudentstasks_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVstudentstasks.CellValueChanged
 
         ' validates all preconditions are met for the data before it goes to the grid.
 
         If valueisbeingchanged = True Then Exit Sub  ' don't recursively call this sub
+        valueisbeingchanged = True
 
         Dim rowindex As Integer = e.RowIndex
         Dim columnindex As Integer = e.ColumnIndex
@@ -104,13 +105,39 @@ Partial Public Class Form1
 
         End If
 
+        valueisbeingchanged = False
+
+    End Sub
+
+    ''' <summary>
+    ''' A mark cell is never put in edit mode, so leaving it commits nothing; its tick is taken by
+    ''' the content click below.
+    ''' </summary>
+    Private Sub DGVstudentstasks_CellBeginEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DGVstudentstasks.CellBeginEdit
+        If TypeOf DGVstudentstasks.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn And DGVstudentstasks.Columns(e.ColumnIndex).Name.StartsWith("gtask.") Then e.Cancel = True
+    End Sub
+
+    ''' <summary>
+    ''' One tick on a mark cell. The cell-change handler toggles the unexcused absence itself, so
+    ''' that tick is handed straight to it; any other mark takes the tick here, which raises
+    ''' CellValueChanged. Locked cells take no tick.
+    ''' </summary>
+    Private Sub DGVstudentstasks_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVstudentstasks.CellContentClick
+        If e.RowIndex < 0 OrElse Not DGVstudentstasks.Columns(e.ColumnIndex).Name.StartsWith("gtask.") Then Exit Sub
+        Dim cell As DataGridViewCell = DGVstudentstasks(e.ColumnIndex, e.RowIndex)
+        If cell.ReadOnly Or Not TypeOf cell Is DataGridViewCheckBoxCell Then Exit Sub
+        If cell.OwningColumn.Name = "gtask.absentunexcused" Then
+            DGVstudentstasks_CellValueChanged(sender, e)
+        Else
+            cell.Value = Not cell.Value
+        End If
     End Sub
 
     ''' <summary>
     ''' Runs for each cell as it is painted. Besides styling, it writes cell values, persistent
     ''' styles and ReadOnly flags on the row.
     ''' </summary>
-    Private Sub DGVstudentstasks_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles MyBase.Load, Me.FormClosing
+    Private Sub DGVstudentstasks_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DGVstudentstasks.CellFormatting
 
         ' get rowindex and column index
 
@@ -174,6 +201,7 @@ Partial Public Class Form1
                     Dim yellowtask As New DataGridViewCellStyle
                     yellowtask.Font = Me.DGVstudentstasks.DefaultCellStyle.Font
                     yellowtask.Alignment = Me.DGVstudentstasks.DefaultCellStyle.Alignment
+                    yellowtask.ForeColor = Me.DGVstudentstasks.DefaultCellStyle.ForeColor
                     yellowtask.BackColor = Color.Yellow
                     e.CellStyle = yellowtask
                 End If
@@ -182,6 +210,7 @@ Partial Public Class Form1
                     Dim yellowdetails As New DataGridViewCellStyle
                     yellowdetails.Font = Me.DGVstudentstasks.DefaultCellStyle.Font
                     yellowdetails.Alignment = Me.DGVstudentstasks.DefaultCellStyle.Alignment
+                    yellowdetails.ForeColor = Me.DGVstudentstasks.DefaultCellStyle.ForeColor
                     yellowdetails.BackColor = Color.Yellow
                     e.CellStyle = yellowdetails
                 End If
@@ -195,6 +224,7 @@ Partial Public Class Form1
                     Dim yellownotes As New DataGridViewCellStyle
                     yellownotes.Font = Me.DGVstudentstasks.DefaultCellStyle.Font
                     yellownotes.Alignment = Me.DGVstudentstasks.DefaultCellStyle.Alignment
+                    yellownotes.ForeColor = Me.DGVstudentstasks.DefaultCellStyle.ForeColor
                     yellownotes.BackColor = Color.Yellow
                     e.CellStyle = yellownotes
                 End If

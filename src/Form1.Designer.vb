@@ -616,6 +616,8 @@ Partial Public Class Form1
         Me.Label6.Text = StringTable.GetText(-1880869398)
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
+        Me.DGVstudentstasks = Me.dgv_Output
+        '
         'MenuStrip1
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.Transparent
@@ -1152,6 +1154,7 @@ Partial Public Class Form1
     Friend WithEvents chk_repstart As System.Windows.Forms.CheckBox
     Friend WithEvents chk_repend As System.Windows.Forms.CheckBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DGVstudentstasks As System.Windows.Forms.DataGridView
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label

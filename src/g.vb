@@ -110,6 +110,7 @@ Public Module g
         AddColumn(table, tag20, GetType(Integer), 0)
         AddColumn(table, tag41, GetType(Integer), -1)
         AddColumn(table, tag52, GetType(Boolean), False)
+        gtask.AddTaskColumns(table)
         table.Columns.Add(tag31, GetType(String), "details")
         table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
         Return table
@@ -186,6 +187,7 @@ Public Module g
         row(tag53) = If(ev.HangoutLink, String.Empty)
         If ev.Created.HasValue Then row(tag46) = ev.Created.Value
         If ev.Updated.HasValue Then row(tag50) = ev.Updated.Value
+        gtask.FillTaskRow(row)
     End Sub
 
     ''' <summary>
