@@ -113,6 +113,7 @@ Public Module g
         gdata.AddColumns(table)
         AddReminderColumns(table)
         timesheet.AddTimeSheetColumns(table)
+        gtask.AddTaskColumns(table)
         table.Columns.Add(tag31, GetType(String), "details")
         table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
         Return table
@@ -191,6 +192,7 @@ Public Module g
         If ev.Updated.HasValue Then row(tag50) = ev.Updated.Value
         gdata.FillColumns(row, ev, idx)
         FillReminders(row, ev, idx)
+        gtask.FillTaskRow(row)
     End Sub
 
     ''' <summary>
