@@ -85,6 +85,7 @@ Public Module GridHelper
         Next
         table.Columns.Add(remindersunset, GetType(String)).DefaultValue = "useDefault"
         table.Columns.Add(notreadonlycolumn, GetType(Boolean), "NOT [" & readonlycolumn & "]")
+        gdata.internalcolumns.AddRange({originaldefault, originalhours, originalminutes, unchanged})
     End Sub
 
     ''' <summary>
