@@ -34,6 +34,11 @@ Partial Public Class Form1
         Next
         DataGridView1.Columns("TITLE").ReadOnly = True
         RefreshTimeColumns()
+        ' Under Mono the grid works out its scrolling from column positions, hidden columns counted
+        ' as shown ones, so the hidden columns are put after the shown ones, where they shift none.
+        For Each column As DataGridViewColumn In DataGridView1.Columns.Cast(Of DataGridViewColumn).Where(Function(c) Not c.Visible).ToList()
+            column.DisplayIndex = DataGridView1.Columns.Count - 1
+        Next
         updatetotals()
     End Sub
 

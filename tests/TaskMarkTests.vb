@@ -23,10 +23,14 @@ Public Class TaskMarkTests
         Return grid
     End Function
 
-    ''' <summary>A left click on the middle of the mark cell, as the mouse gives it.</summary>
+    ''' <summary>
+    ''' A left click on the middle of the mark cell, as the mouse gives it, once the cell is in view:
+    ''' making it current scrolls it there (under Mono, FirstDisplayedScrollingColumnIndex only keeps
+    ''' the number and scrolls nothing, and a press on a cell out of view scrolls before the click).
+    ''' </summary>
     Private Shared Sub Tick(ByVal grid As DataGridView, ByVal row As Integer, ByVal mark As String)
         Dim col As Integer = grid.Columns("gtask." & mark).Index
-        grid.FirstDisplayedScrollingColumnIndex = col
+        grid.CurrentCell = grid(col, row)
         Dim r As Rectangle = grid.GetCellDisplayRectangle(col, row, False)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
         For Each handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
@@ -61,6 +65,7 @@ Public Class TaskMarkTests
                    Assert.Equal(Color.LightGray, grid.Rows(1).Cells("gtask.task").Style.BackColor)
                    Assert.Equal(Color.LightGray, grid.Rows(1).Cells("gtask.details").Style.BackColor)
 
+                   grid.CurrentCell = grid.Rows(2).Cells("gtask.task")
                    Dim title As String = grid.Rows(2).Cells("description").Value
                    grid.Rows(2).Cells("description").Value = "Moved"
                    grid.Refresh()

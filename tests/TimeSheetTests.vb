@@ -25,6 +25,7 @@ Public Class TimeSheetTests
     ''' <summary>The colour the grid paints inside the customer cell of each row, by event id.</summary>
     Private Shared Function CustomerColours(ByVal main As Form1) As Dictionary(Of String, Color)
         Dim grid As DataGridView = main.DataGridView1
+        grid.CurrentCell = grid(grid.Columns(timesheet.CELLCUSTOMER).Index, 0)
         grid.ClearSelection()
         Dim bmp As New Bitmap(grid.Width, grid.Height)
         grid.DrawToBitmap(bmp, New Rectangle(0, 0, grid.Width, grid.Height))
