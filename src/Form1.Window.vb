@@ -44,8 +44,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The picker binds and filters the grid before it shows this window; the window's own row
-    ''' filter (private events, hidden rows) is applied over it then, and the columns fill the
-    ''' window's width.
+    ''' filter (private events, hidden rows) is applied over it then, and the grid is laid out
+    ''' again at the window's size.
     ''' </summary>
     Private Sub Form1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible OrElse DataGridView1.DataSource Is Nothing OrElse DataGridView1.DataSource IsNot g.calview Then Return
