@@ -8,6 +8,7 @@ Imports System.Threading
 Public Module Ui
 
     Private host As Form
+    Private store As String
     ''' <summary>Texts of the message boxes shown, oldest first.</summary>
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>Button texts to press on the next message boxes; "OK" or "Yes" when empty.</summary>
@@ -70,7 +71,9 @@ Public Module Ui
         Dim shift As Integer = (Today - New Date(2026, 12, 15)).Days
         Dim xml As String = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "sample-store.xml"))
         xml = Text.RegularExpressions.Regex.Replace(xml, "\d{4}-\d{2}-\d{2}", Function(m) Date.Parse(m.Value).AddDays(shift).ToString("yyyy-MM-dd"))
+        If store IsNot Nothing Then IO.File.Delete(store)
         Dim path As String = IO.Path.GetTempFileName()
+        store = path
         IO.File.WriteAllText(path, xml)
         Environment.SetEnvironmentVariable("GCAL_STORE", path)
         gcaltoolkit.g.AreWeGroup = True
