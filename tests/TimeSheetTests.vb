@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Drawing
 Imports gcaltoolkit
 
 ''' <summary>
