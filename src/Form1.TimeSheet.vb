@@ -35,23 +35,17 @@ Partial Public Class Form1
         pulledcalendars.Clear()
         If Not loadcalendarevents Then Exit Sub
         Dim loaded As DataTable = New DataView(TimeSheetTable).ToTable(True, g.tag41)
-        Dim shown As DataTable = g.calitem
-        ' g's loader adds to g.calitem; while it runs here that is pulledrows, so the table the
-        ' grid shows is changed only by addrowstotimesheet, on the window's thread.
-        g.calitem = pulledrows
-        Try
-            For i As Integer = 0 To loaded.Rows.Count - 1
-                If worker.CancellationPending Then
-                    e.Cancel = True
-                    Exit For
-                End If
-                g.DataImportListView(CInt(loaded.Rows(i)(0)))
-                pulledcalendars.Add(CInt(loaded.Rows(i)(0)))
-                worker.ReportProgress((i + 1) * 100 \ loaded.Rows.Count)
-            Next
-        Finally
-            g.calitem = shown
-        End Try
+        ' The pulled events go into pulledrows, so the table the grid shows is changed only by
+        ' addrowstotimesheet, on the window's thread.
+        For i As Integer = 0 To loaded.Rows.Count - 1
+            If worker.CancellationPending Then
+                e.Cancel = True
+                Exit For
+            End If
+            g.DataImportListView(CInt(loaded.Rows(i)(0)), pulledrows)
+            pulledcalendars.Add(CInt(loaded.Rows(i)(0)))
+            worker.ReportProgress((i + 1) * 100 \ loaded.Rows.Count)
+        Next
     End Sub
 
     ''' <summary>

@@ -134,21 +134,22 @@ Public Module g
     End Function
 
     ''' <summary>
-    ''' Pulls the events of calendar idx into calitem, only those starting inside the chosen dates
+    ''' Pulls the events of calendar idx into calitem (or the table given), only those starting inside the chosen dates
     ''' unless All Years is chosen, and writes them as that calendar's archive.
     ''' </summary>
-    Public Sub DataImportListView(ByVal idx As Integer)
+    Public Sub DataImportListView(ByVal idx As Integer, Optional ByVal table As DataTable = Nothing)
+        If table Is Nothing Then table = calitem
         Dim calendar As shelfcalendarTitles2 = groupCalendarNames.Item(idx)
         Dim request = calTasks.Events.List(calendar.Id)
         If StartBackDateCheckbox Then
             request.TimeMin = datetimerangeselector1.Date
             request.TimeMax = datetimerangeselector2.Date.AddDays(1)
         End If
-        Dim archive As DataTable = calitem.Clone()
+        Dim archive As DataTable = table.Clone()
         For Each ev As [Event] In request.Fetch().Items
-            Dim row As DataRow = calitem.NewRow()
+            Dim row As DataRow = table.NewRow()
             FillRow(row, ev, idx)
-            calitem.Rows.Add(row)
+            table.Rows.Add(row)
             archive.ImportRow(row)
         Next
         archive.WriteXml(ArchiveFolder() & "\" & MakeSafeFileName(calendar.Title) & ".xml", XmlWriteMode.WriteSchema)
