@@ -465,13 +465,12 @@ Public Class startup2
             If BackgroundWorker2.IsBusy <> True Then
                 ' Start the asynchronous operation.
                 BackgroundWorker2.RunWorkerAsync()
-                ' Cancelling only ends this wait and sets e.Cancel. BackgroundWorker2 is not told
-                ' to cancel and keeps running, and its completion handler does nothing.
+                ' Cancelling sets e.Cancel, and the wait goes on until BackgroundWorker2, told to
+                ' cancel as well, has stopped. Its completion handler does nothing.
                 While (BackgroundWorker2.IsBusy = True)
                     If (BackgroundWorker1.CancellationPending = True) Then
                         e.Cancel = True
 
-                        Exit While
                     End If
                 End While
             Else
@@ -506,6 +505,8 @@ Public Class startup2
             Dim cal2 As String
 
             For Each Item0 As String In ListBox1.SelectedItems
+
+                If BackgroundWorker2.CancellationPending Then Exit For
 
                 cal2 = Item0
 
@@ -776,9 +777,9 @@ Public Class startup2
 
 
             Try
-                ' CancelAsync relies on WorkerSupportsCancellation being set in the designer, and
-                ' it only signals BackgroundWorker1.
+                ' CancelAsync relies on WorkerSupportsCancellation being set in the designer.
                 BackgroundWorker1.CancelAsync()
+                BackgroundWorker2.CancelAsync()
 
             Catch ex As Exception
                 MsgBox("Error encountered state")
@@ -792,9 +793,7 @@ Public Class startup2
 
         ListBox1.Items.Clear()
 
-        ' The flag is flipped instead of read from the box, so it has to equal the box's previous
-        ' state on every change, or the list and the saved setting both come out inverted.
-        startNoinv = Not startNoinv
+        startNoinv = HideUnselectedCheckBox.Checked
 
 
         If startNoinv Then

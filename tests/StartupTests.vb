@@ -78,18 +78,22 @@ Public Class StartupTests
                    For i As Integer = 1 To 20000
                        xml.AppendFormat("<event id=""e{0}"" summary=""Event {0}"" startDateTime=""{1:yyyy-MM-dd}T09:00:00""/>", i, Today)
                    Next
+                   xml.AppendFormat("</calendar><calendar id=""small"" summary=""Small"" selected=""true""><event id=""s1"" summary=""Small"" startDateTime=""{0:yyyy-MM-dd}T09:00:00""/>", Today)
                    IO.File.WriteAllText(Environment.GetEnvironmentVariable("GCAL_STORE"), xml.Append("</calendar></store>").ToString())
                    Ui.Connect()
+                   Dim options As form4 = forms.form4
                    Dim picker As startup2 = forms.startup2
+                   picker.CheckBox1.Checked = True
+                   picker.ListBox1.SetSelected(1, True)
                    picker.Button2.PerformClick()
                    Assert.True(picker.Button4.Visible)
                    Ui.Answers.Enqueue("Yes")
                    picker.Button4.PerformClick()
-                   Ui.WaitFor(Function() picker.IsDisposed OrElse Not picker.Visible)
-                   Assert.Equal({"Cancel button event retrieval?", "Operation cancelled by user."}, Ui.Messages.Take(2).ToArray())
-                   ' The loader is not told to stop and runs on; the program would end here.
-                   Ui.WaitFor(Function() Not picker.BackgroundWorker2.IsBusy, 60)
-                   Assert.False(forms.Form1.Visible)
+                   ' Closing the Options window ends the program: the loader has stopped by then.
+                   Ui.WaitFor(Function() options.IsDisposed, 60)
+                   Assert.False(picker.BackgroundWorker2.IsBusy)
+                   Assert.Equal({"Cancel button event retrieval?", "Operation cancelled by user."}, Ui.Messages.ToArray())
+                   Assert.Empty(g.calitem.Select(g.tag18 & " = 's1'"))
                End Sub)
     End Sub
 
@@ -103,11 +107,13 @@ Public Class StartupTests
                    Assert.Equal({"Alice", "Team Planning"}, picker.ListBox1.Items.Cast(Of String).ToArray())
                    gcaltoolkit.My.MySettings.Default.Save()
                    gcaltoolkit.My.MySettings.Default.Reload()
-                   picker.Hide()
-                   picker.Show()
+                   picker.Close()
+                   Ui.Connect()
+                   picker = forms.startup2
                    Assert.True(picker.CheckBox1.Checked)
                    Assert.True(picker.HideUnselectedCheckBox.Checked)
-                   Assert.Equal(2, picker.ListBox1.Items.Count)
+                   Assert.Equal({"Alice", "Team Planning"}, picker.ListBox1.Items.Cast(Of String).ToArray())
+                   Assert.True(CBool(gcaltoolkit.My.MySettings.Default(g.tag52)))
 
                    picker.RadioButton2.Checked = True
                    Assert.True(picker.RadioButton1.Checked)
