@@ -243,7 +243,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Escapes a value for a DataColumn LIKE expression. Brackets and % are wrapped in brackets,
+    ''' Escapes a value for a DataColumn LIKE expression. Brackets, * and % are wrapped in brackets,
     ''' and an apostrophe is doubled for the string literal. For example, 50% becomes 50[%] and
     ''' O'Neil becomes O''Neil.
     ''' </summary>
@@ -252,7 +252,7 @@ Partial Public Class Form1
         For i As Integer = 0 To valueWithoutWildcards.Length - 1
             Dim c As Char = valueWithoutWildcards(i)
             Select Case c
-                Case "", "]", "[", "%"
+                Case "*", "]", "[", "%"
                     sb.Append("["c).Append(c).Append("]"c)
                 Case "'"
                     sb.Append("''")

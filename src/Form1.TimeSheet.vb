@@ -11,12 +11,12 @@ Partial Public Class Form1
     Dim pulledcalendars As New List(Of Integer)
 
     ''' <summary>
-    ''' Starts the update worker with the window disabled; Frmreporter_RunWorkerCompleted enables
-    ''' it again.
+    ''' Starts the update worker with the window disabled but for its menus, where Cancel sync
+    ''' stops it; Frmreporter_RunWorkerCompleted enables it again.
     ''' </summary>
     Private Sub ReLoadTimeSheet_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReLoadTimeSheet_Button.Click
         For Each ctl As Control In Me.Controls
-            ctl.Enabled = False
+            If ctl IsNot MainMenuStrip Then ctl.Enabled = False
         Next
         Me.Inputs_GroupBox.Visible = False
         Me.SpinningImage_Gif_PictureBox.Visible = True
@@ -25,7 +25,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs on the update worker: pulls the events of every calendar in the table again, over the
+    ''' Runs on the update worker: pulls the events of every calendar chosen at load again, over the
     ''' range they were loaded with, into pulledrows, reporting progress after each calendar.
     ''' Nothing in this program downloads spreadsheets or publishes to fusion tables, so only
     ''' loadcalendarevents has work to do.
@@ -34,17 +34,17 @@ Partial Public Class Form1
         pulledrows = g.GetGroupData()
         pulledcalendars.Clear()
         If Not loadcalendarevents Then Exit Sub
-        Dim loaded As DataTable = New DataView(TimeSheetTable).ToTable(True, g.tag41)
+        Dim loaded As List(Of Integer) = gdata.loadedcalendars
         ' The pulled events go into pulledrows, so the table the grid shows is changed only by
         ' addrowstotimesheet, on the window's thread.
-        For i As Integer = 0 To loaded.Rows.Count - 1
+        For i As Integer = 0 To loaded.Count - 1
             If worker.CancellationPending Then
                 e.Cancel = True
                 Exit For
             End If
-            g.DataImportListView(CInt(loaded.Rows(i)(0)), pulledrows)
-            pulledcalendars.Add(CInt(loaded.Rows(i)(0)))
-            worker.ReportProgress((i + 1) * 100 \ loaded.Rows.Count)
+            g.DataImportListView(loaded(i), pulledrows)
+            pulledcalendars.Add(loaded(i))
+            worker.ReportProgress((i + 1) * 100 \ loaded.Count)
         Next
     End Sub
 

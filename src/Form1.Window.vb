@@ -18,7 +18,12 @@ Partial Public Class Form1
         ' are committed, so a cell is edited from a keystroke or F2 rather than on entering it.
         DataGridView1.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         a.filtertext = String.Empty
-        gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.tag41))).Distinct().ToList()
+        ' Every calendar chosen in the picker, also one with no event in the range; an archive's own.
+        If g.AreWeGroup Then
+            gdata.loadedcalendars = startup2.ListBox1.SelectedItems.Cast(Of String).Select(Function(t) g.groupCalendarNames.FindLastIndex(Function(c) c.Title = t)).ToList()
+        Else
+            gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.tag41))).Distinct().ToList()
+        End If
 
         UpdateColumnVisibility()
         UpdateColumns()

@@ -85,7 +85,9 @@ Public Module GridHelper
         Next
         table.Columns.Add(remindersunset, GetType(String)).DefaultValue = "useDefault"
         table.Columns.Add(notreadonlycolumn, GetType(Boolean), "NOT [" & readonlycolumn & "]")
-        gdata.internalcolumns.AddRange({originaldefault, originalhours, originalminutes, unchanged})
+        ' The reminders under the header the CSV export looks for.
+        table.Columns.Add("reminders", GetType(String), "[" & remindercolumn & "]")
+        gdata.internalcolumns.AddRange({originaldefault, originalhours, originalminutes, unchanged, "reminders"})
     End Sub
 
     ''' <summary>

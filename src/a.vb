@@ -28,29 +28,25 @@ Public Module a
 
     ''' <summary>
     ''' Re-applies the row filter: the one calendar shown while Tag Searching is off, private
-    ''' events and the filter window's condition; rows marked hidden stay left out under Hide.
+    ''' events and the filter window's condition; under Hide, the rows marked hidden now are left
+    ''' out (LEFTOUT), and a row marked later stays in the grid until the filter is applied again.
     ''' </summary>
     Public Sub um()
         Dim parts As New List(Of String)
         If g.tagSearchDefault = False Then parts.Add(g.tag41 & " = '" & g.calidx & "'")
         If Not bz Then parts.Add("visibility <> 'private'")
         If filtertext <> String.Empty Then parts.Add(filtertext)
+        If Not hiddenshown Then parts.Add("LEFTOUT = False")
         ' Under Mono a grid left with no rows keeps its old current cell and then misses the
-        ' rows that come back, so the current cell is let go first.
+        ' rows that come back, so the current cell is let go first. The view shows no rows while
+        ' LEFTOUT is set, so the grid rebuilds its rows once.
         f2.DataGridView1.CurrentCell = Nothing
-        g.calview.RowFilter = String.Join(" AND ", parts)
-        ShowHidden()
-    End Sub
-
-    ''' <summary>
-    ''' Shows the grid's rows marked hidden, or leaves them out (and out of the selection).
-    ''' </summary>
-    Private Sub ShowHidden()
-        f2.DataGridView1.CurrentCell = Nothing
-        For Each row As DataGridViewRow In f2.DataGridView1.Rows
-            row.Visible = hiddenshown OrElse CType(row.DataBoundItem, DataRowView)("HIDDEN") = False
-            If Not row.Visible Then row.Selected = False
+        g.calview.RowStateFilter = DataViewRowState.None
+        For Each row As DataRow In g.calitem.Rows
+            row("LEFTOUT") = Not hiddenshown AndAlso row("HIDDEN")
         Next
+        g.calview.RowFilter = String.Join(" AND ", parts)
+        g.calview.RowStateFilter = DataViewRowState.CurrentRows
     End Sub
 
     ''' <summary>
@@ -78,7 +74,7 @@ Public Module a
     ''' </summary>
     Public Sub cd()
         hiddenshown = True
-        ShowHidden()
+        um()
     End Sub
 
     ''' <summary>
@@ -86,7 +82,7 @@ Public Module a
     ''' </summary>
     Public Sub ce()
         hiddenshown = False
-        ShowHidden()
+        um()
     End Sub
 
     ''' <summary>

@@ -19,7 +19,7 @@ Public Module gdata
     Public extrarow As Integer
     Public timeish As Boolean
     Public forfonttype As Integer
-    ' The calendar indexes whose events the grid held when it was last bound.
+    ' The calendar indexes loaded when the grid was last bound.
     Public loadedcalendars As New List(Of Integer)
 
     ' The fourteen columns the View menu shows and hides, with their headers.
@@ -133,7 +133,7 @@ Public Module gdata
     Public Sub AddColumns(ByVal table As DataTable)
         Add(table, GetType(Boolean), False, False, "deleted", "HIDDEN", "NOTINSYNC", "SELECT", "modified?", "cq")
         Add(table, GetType(Boolean), False, True, "Organizer is self", "guests can modify", "Private Copy", "Use Defaults", "accept change", "createGmailMeetURL", "deleted orig", "rowproxy", "textdirty", "pushup rrules", "pushup colors", "pushup times", "pushup text", "Organizer is self- orig", "Organizer is self- hidden", "guests can modify- orig", "guests can modify- hidden",
-            "PAST", "DONE", "PENDING", "CHKNOTINSYNC", "BOLD", "CHKHIDDEN", "REPLACED", "highlight", "StimeChg", "EtimeChg", "nameChg", "LocationChg")
+            "PAST", "DONE", "PENDING", "CHKNOTINSYNC", "BOLD", "CHKHIDDEN", "LEFTOUT", "REPLACED", "highlight", "StimeChg", "EtimeChg", "nameChg", "LocationChg")
         Add(table, GetType(String), String.Empty, False, "TITLE", "coloridx", "Mod", "dynamic", "duration", "ch", "cj", "bl", "cb", "co", "ci")
         Add(table, GetType(String), String.Empty, True, "visibility", "cl", "pushup description", "pushdown description", "pushdown location", "pushdown details", "hangoutLink orig", "colorId orig", "INITITL", "origcoloridx")
         Add(table, GetType(String), "No", True, "changedSchema")

@@ -126,14 +126,14 @@ Public Class AclResource : Inherits Resource
         Return Read(Function(doc) New Data.Acl With {.Items = FindCalendar(doc, calendarId).Elements("acl").Select(AddressOf ToRule).ToList()})
     End Function
 
-    ' The rule's Id is "type:value" for a user or group scope, else the scope type; a rule with that Id is replaced.
+    ' The rule's Id is "type:value", or "default" for the public scope; a rule with that Id is replaced.
     Public Function Insert(body As Data.AclRule, calendarId As String) As Request(Of Data.AclRule)
         Return Write(
             Function(doc)
                 If body Is Nothing OrElse body.Scope Is Nothing OrElse String.IsNullOrEmpty(body.Scope.Type) Then Throw New ArgumentException("An ACL rule needs a Scope with a Type.")
                 Dim c = FindCalendar(doc, calendarId)
                 Dim type = body.Scope.Type
-                Dim id = If(type = "user" OrElse type = "group", type & ":" & body.Scope.Value, type)
+                Dim id = If(type = "default", type, type & ":" & body.Scope.Value)
                 Dim x = RuleXml(New Data.AclRule With {.Id = id, .Role = body.Role, .Scope = body.Scope})
                 Dim same = c.Elements("acl").FirstOrDefault(Function(a) Attr(a, "id") = id)
                 If same IsNot Nothing Then same.ReplaceWith(x) Else c.AddFirst(x)

@@ -103,15 +103,16 @@ Public Class MainWindowTests
     Public Sub ExportCsv_BothItemsWriteTheFlaggedColumns_AndNoColumnShowsItsMessage()
         Ui.Run(Sub()
             Load()
-            m.MenuItem19.PerformClick()
+            m.MenuItem19.PerformClick() : m.MenuItem34.PerformClick()
             For Each item In {m.ExportAsCSVToolStripMenuItem, m.WriteCSVToolStripMenuItem}
                 Dim path As String = IO.Path.GetTempFileName() & ".csv"
                 SaveAs(path)
                 item.PerformClick()
                 Dim lines As String() = IO.File.ReadAllLines(path)
                 Assert.Equal(9, lines.Length)
-                Assert.Equal("""description"",""location""", lines(0))
-                Assert.Contains("""Dentist"",""12 High Street, London""", lines)
+                Assert.Equal("""description"",""location"",""reminders""", lines(0))
+                Assert.Contains("""Dentist"",""12 High Street, London"",""popup 30""", lines)
+                Assert.Contains("""Team stand-up"","""",""default""", lines)
             Next
             SaveAs(Nothing)
             Call New Form1().ExportAsCSVToolStripMenuItem.PerformClick()
@@ -155,7 +156,7 @@ Public Class MainWindowTests
         Ui.Run(Sub()
             Load()
             For Each item As Action In {Sub() m.FilterToolStripMenuItem.PerformClick(), Sub() m.Button1.PerformClick()}
-                For Each text As String In {"o'", "ROOM 3", Nothing}
+                For Each text As String In {"o'", "ROOM 3", "5*f", "*", Nothing}
                     Dim t As String = text
                     Dlg(Of frmAdvancedFilter)(Sub(w)
                         w.ColumnComboBox.SelectedItem = m.DataGridView1.Columns("location")
@@ -163,10 +164,10 @@ Public Class MainWindowTests
                         If t Is Nothing Then w.ClearButton.PerformClick() Else w.FilterButton.PerformClick()
                     End Sub)
                     item()
-                    Assert.Equal(If(t Is Nothing, 8, If(t = "o'", 0, 1)), Shown().Length)
+                    Assert.Equal(If(t Is Nothing, 8, If(t = "ROOM 3", 1, 0)), Shown().Length)
                 Next
             Next
-            Assert.Equal("50[%] O''Neil [[]x[]]", Form1.EscapeLikeValue("50% O'Neil [x]"))
+            Assert.Equal("50[%] O''Neil [[]x[]] [*]", Form1.EscapeLikeValue("50% O'Neil [x] *"))
         End Sub)
     End Sub
 
@@ -225,29 +226,33 @@ Public Class MainWindowTests
     <Fact>
     Public Sub MoveForwardDaylight_Reload_AndCancelSync()
         Ui.Run(Sub()
-            Load()
+            Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
+            IO.File.WriteAllText(store, IO.File.ReadAllText(store).Replace("</store>", "<calendar id=""empty"" summary=""Empty"" selected=""true""/></store>"))
+            m = Ui.ConnectAndLoad("Alice", "Team Planning", "Empty")
             Dim start As Date = Row("Dentist")("start")
             m.MoveForwardDaylightToolStripMenuItem.PerformClick()
             Assert.Equal(start.AddHours(1), Row("Dentist")("start"))
             Assert.Equal(Today.AddDays(6), Row("Annual leave")("start"))
 
-            Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
-            IO.File.WriteAllText(store, IO.File.ReadAllText(store).Replace("""Dentist""", """Dentist (moved)"""))
+            Dim xml As String = IO.File.ReadAllText(store).Replace("""Dentist""", """Dentist (moved)""")
+            IO.File.WriteAllText(store, xml.Replace("selected=""true""/>", "selected=""true""><event id=""em-new"" summary=""Added later"" startDateTime=""" & Today.ToString("yyyy-MM-dd") & "T08:00:00""/></calendar>"))
             Pick("Christmas party")
             Key(m, Keys.Shift Or Keys.Delete)
             m.ReloadToolStripMenuItem.PerformClick()
-            Assert.Equal(8, Shown().Length)
+            Assert.Equal(9, Shown().Length)
             Assert.Equal(start, Row("Dentist (moved)")("start"))
+            Assert.Equal("Empty", Row("Added later")(g.tag48))
 
             AddHandler m.BackgroundWorker1.DoWork, Sub(s, e)
                 While Not m.BackgroundWorker1.CancellationPending : Threading.Thread.Sleep(10) : End While
             End Sub
-            m.BackgroundWorker1.RunWorkerAsync()
+            m.ReLoadTimeSheet_Button.PerformClick()
             Ui.Answers.Enqueue("No")
             m.CancelSyncToolStripMenuItem.PerformClick()
             Assert.True(m.BackgroundWorker1.IsBusy)
+            Assert.True(m.MainMenuStrip.Enabled AndAlso m.CancelSyncToolStripMenuItem.Enabled)
             m.CancelSyncToolStripMenuItem.PerformClick()
-            Ui.WaitFor(Function() Not m.BackgroundWorker1.IsBusy)
+            Ui.WaitFor(Function() Not m.BackgroundWorker1.IsBusy AndAlso m.ReLoadTimeSheet_Button.Enabled)
             Assert.Equal(2, Ui.Messages.Where(Function(t) t.StartsWith("Are you sure")).Count())
         End Sub)
     End Sub
@@ -330,10 +335,17 @@ Public Class MainWindowTests
             Pick("Team stand-up")
             m.撤消隐藏ToolStripMenuItem.PerformClick()
             Assert.Equal("WhiteSmoke", Row("Team stand-up")("BACKCOLOR"))
+            m.DataGridView1.CurrentCell = m.DataGridView1.Rows(2).Cells("description")
             m.HideToolStripMenuItem.PerformClick()
             Assert.Equal({"Team stand-up", "Dentist"}, Shown())
+            Row("Dentist")("PAST") = False
+            Pick("Team stand-up", "Dentist")
+            m.撤消隐藏ToolStripMenuItem.PerformClick()
+            m.HideToolStripMenuItem.PerformClick()
+            Assert.Empty(Shown())
             m.ShowToolStripMenuItem1.PerformClick()
             Assert.Equal(8, Shown().Length)
+            Row("Dentist")("PAST") = True
             Pick("Team stand-up")
             m.永久删除这些事件ToolStripMenuItem.PerformClick()
             Assert.True(Row("Team stand-up")("deleted") AndAlso Row("Team stand-up")("TITLE") = "MsgOnePendingEvent")
@@ -366,21 +378,30 @@ Public Class MainWindowTests
                 items(i).PerformClick()
             Next
             Assert.Equal({"user:frank@example.com=writer", "group:dev@example.com=writer"}, rules())
-            Dlg(Of SpecialSharing)(Sub(w)
-                w.ScopeComboBox.SelectedItem = "domain" : w.WhoTextBox.Text = "example.com" : w.ShareButton.PerformClick() : w.Close()
-            End Sub)
-            m.SpecialSharingToolStripMenuItem.PerformClick()
-            Assert.Contains("domain=reader", rules())
+            For Each domain As String In {"example.org", "example.net"}
+                Dim who As String = domain
+                Dlg(Of SpecialSharing)(Sub(w)
+                    w.ScopeComboBox.SelectedItem = "domain" : w.WhoTextBox.Text = who : w.ShareButton.PerformClick() : w.Close()
+                End Sub)
+                m.SpecialSharingToolStripMenuItem.PerformClick()
+            Next
+            Assert.Contains("domain:example.org=reader", rules())
+            Assert.Contains("domain:example.net=reader", rules())
             m.SetCalendarShareSettingsToolStripMenuItem.PerformClick()
             Assert.Contains("default=reader", rules())
             Ui.Answers.Enqueue("No")
             m.SetCalendarShareSettingsToolStripMenuItem.PerformClick()
             Assert.DoesNotContain("default=reader", rules())
+            Pick("Dentist")
+            m.撤消隐藏ToolStripMenuItem.PerformClick()
+            m.HideToolStripMenuItem.PerformClick()
+            Dim listed As Integer
             Dlg(Of EventPicker)(Sub(w)
-                w.EventsListBox.SelectedIndex = 3 : w.PickButton.PerformClick()
+                listed = w.EventsListBox.Items.Count : w.EventsListBox.SelectedIndex = 3 : w.PickButton.PerformClick()
             End Sub)
             m.EventPickerToolStripMenuItem.PerformClick()
-            Assert.Equal({3}, m.DataGridView1.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray())
+            Assert.Equal(7, listed)
+            Assert.Equal({Shown()(3)}, m.DataGridView1.SelectedRows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("description").Value)).ToArray())
         End Sub)
     End Sub
 
