@@ -59,7 +59,7 @@ Public Module GridHelper
     ' The columns the Read only, Not read only and Reminder menus show.
     Public Const readonlycolumn As String = "read only"
     Public Const notreadonlycolumn As String = "not read only"
-    Public Const remindercolumn As String = "reminder"
+    Public Const remindercolumn As String = "reminders"
 
     Public prev_row As Integer
 
@@ -85,9 +85,7 @@ Public Module GridHelper
         Next
         table.Columns.Add(remindersunset, GetType(String)).DefaultValue = "useDefault"
         table.Columns.Add(notreadonlycolumn, GetType(Boolean), "NOT [" & readonlycolumn & "]")
-        ' The reminders under the header the CSV export looks for.
-        table.Columns.Add("reminders", GetType(String), "[" & remindercolumn & "]")
-        gdata.internalcolumns.AddRange({originaldefault, originalhours, originalminutes, unchanged, "reminders"})
+        gdata.internalcolumns.AddRange({originaldefault, originalhours, originalminutes, unchanged})
     End Sub
 
     ''' <summary>
