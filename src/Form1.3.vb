@@ -255,9 +255,11 @@ Partial Public Class Form1
         End If
 
         If (dgvc.Name = "gtask.present") Then
-            ' Setting a cell value here raises CellValueChanged from inside formatting.
-            If (e.Value = False And dgvr.Cells("gtask.absentunexcused").Value = True) Then
-                dgvr.Cells("gtask.present").Value = True
+            ' Setting a cell value here raises CellValueChanged from inside formatting. A row
+            ' marked unexcused absent is never present.
+            If (e.Value = True And dgvr.Cells("gtask.absentunexcused").Value = True) Then
+                dgvr.Cells("gtask.present").Value = False
+                e.Value = False
             End If
             ' A present row gets a red task cell and five locked cells. Both the style and the
             ' locks are stored on the cells and outlast this paint.

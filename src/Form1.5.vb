@@ -223,6 +223,7 @@ Partial Public Class Form1
             Next
         Catch ex As Exception
             MsgBox("Error: Possibly Cannot change column format to string while datagridview has data.")
+            Exit Sub
         End Try
         Try
             saveDialog.Filter = "*.csv|*.csv"
@@ -464,11 +465,11 @@ Partial Public Class Form1
                             End If
 
                         ElseIf wasphraseatstart Then
-                            bld.Append(reprow)
                             bld.Append(gdata.replaceedittext)
+                            bld.Append(reprow)
                         ElseIf wasphraseatend Then
-                            bld.Append(gdata.replaceedittext)
                             bld.Append(reprow)
+                            bld.Append(gdata.replaceedittext)
                         ElseIf wasphraseanywhere Then
                             bld.Length = 0
                             ' Anywhere replaces the whole value, so the check below fires only

@@ -68,7 +68,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Every eligible row in the grid is toggled, not only the selected ones.
+    ''' Every eligible row in the grid that is not marked yet is marked, not only the selected ones.
     ''' </summary>
     Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 标记为不在同步ToolStripMenuItem1.Click
 
@@ -85,7 +85,7 @@ Partial Public Class Form1
         For Each rv As DataRowView In tmpar
 
             ' Past, done and pending rows are never touched by any of these mark handlers.
-            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
+            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False And Not rv("NOTINSYNC") Then
 
                 If Not rv("NOTINSYNC") Then
                     ' CHKNOTINSYNC is flipped, not set, so it stays equal to NOTINSYNC only if the
@@ -114,8 +114,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This works on the selected rows only. Because the same toggle runs as above, a marked row is
-    ''' cleared, but an unmarked selected row gets marked.
+    ''' This works on the selected rows only. A marked row is cleared; an unmarked one is left as it
+    ''' is.
     ''' </summary>
     Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消标记为不在同步ToolStripMenuItem1.Click
 
@@ -129,7 +129,7 @@ Partial Public Class Form1
         ' Process the grid
         For Each rv As DataRowView In tmpar
 
-            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
+            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False And rv("NOTINSYNC") Then
 
                 If Not rv("NOTINSYNC") Then
                     rv("CHKNOTINSYNC") = Not rv("CHKNOTINSYNC")
@@ -152,7 +152,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Every eligible row in the grid is toggled, not only the selected ones.
+    ''' Every eligible row in the grid that is not hidden yet is hidden, not only the selected ones.
     ''' </summary>
     Private Sub 隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem.Click
 
@@ -166,7 +166,7 @@ Partial Public Class Form1
         ' Process the grid
         For Each rv As DataRowView In tmpar
 
-            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
+            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False And Not rv("HIDDEN") Then
 
                 If Not rv("HIDDEN") Then
                     rv("CHKHIDDEN") = Not rv("CHKHIDDEN")
@@ -191,8 +191,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This works on the selected rows only. A hidden row is shown again, and an unhidden selected
-    ''' row gets hidden.
+    ''' This works on the selected rows only. A hidden row is shown again; an unhidden one is left as
+    ''' it is.
     ''' </summary>
     Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消隐藏ToolStripMenuItem.Click
 
@@ -206,7 +206,7 @@ Partial Public Class Form1
         ' Process the grid
         For Each rv As DataRowView In tmpar
 
-            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
+            If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False And rv("HIDDEN") Then
 
                 If Not rv("HIDDEN") Then
                     rv("CHKHIDDEN") = Not rv("CHKHIDDEN")
@@ -258,7 +258,7 @@ Partial Public Class Form1
                 Else
                     rv("DELETED") = False
                     If rv("BOLD") = False And rv("NOTINSYNC") = False And _
-                       Not rv("HIDDEN") Then rv("BACKCOLOR") = 1
+                       Not rv("HIDDEN") Then rv("BACKCOLOR") = "White"
                 End If
 
             End If
@@ -275,7 +275,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This runs over every grid row with the same overwrite and mark logic as the delete handlers.
+    ''' This runs over every grid row: each title is put back from INITITL, so the row's deleted mark
+    ''' is cleared.
     ''' </summary>
     Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除这些事件ToolStripMenuItem.Click
 
@@ -294,14 +295,14 @@ Partial Public Class Form1
 
             If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
 
-                rv("TITLE") = "MsgOnePendingEvent"
+                rv("TITLE") = rv("INITITL")
 
                 If rv("TITLE") <> rv("INITITL") Then
                     rv("BACKCOLOR") = "WhiteSmoke" : rv("DELETED") = True : rv("SELECT") = False
                 Else
                     rv("DELETED") = False
                     If rv("BOLD") = False And rv("NOTINSYNC") = False And _
-                       Not rv("HIDDEN") Then rv("BACKCOLOR") = 1
+                       Not rv("HIDDEN") Then rv("BACKCOLOR") = "White"
                 End If
 
             End If
@@ -345,7 +346,7 @@ Partial Public Class Form1
                 Else
                     rv("DELETED") = False
                     If rv("BOLD") = False And rv("NOTINSYNC") = False And _
-                       Not rv("HIDDEN") Then rv("BACKCOLOR") = 1
+                       Not rv("HIDDEN") Then rv("BACKCOLOR") = "White"
                 End If
 
             End If
@@ -362,7 +363,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This works on the selected rows only, with the same title text as the handler above.
+    ''' This works on the selected rows only: each title is put back from INITITL, so the row's
+    ''' deleted mark is cleared.
     ''' </summary>
     Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除ToolStripMenuItem.Click
 
@@ -381,14 +383,14 @@ Partial Public Class Form1
 
             If rv("PAST") = False And rv("DONE") = False And rv("PENDING") = False Then
 
-                rv("TITLE") = "MsgPendingEvents"
+                rv("TITLE") = rv("INITITL")
 
                 If rv("TITLE") <> rv("INITITL") Then
                     rv("BACKCOLOR") = "WhiteSmoke" : rv("DELETED") = True : rv("SELECT") = False
                 Else
                     rv("DELETED") = False
                     If rv("BOLD") = False And rv("NOTINSYNC") = False And _
-                       Not rv("HIDDEN") Then rv("BACKCOLOR") = 1
+                       Not rv("HIDDEN") Then rv("BACKCOLOR") = "White"
                 End If
 
             End If

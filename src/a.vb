@@ -27,13 +27,13 @@ Public Module a
     End Property
 
     ''' <summary>
-    ''' Re-applies the row filter: the one calendar shown while Tag Searching is off, private
+    ''' Re-applies the row filter: the calendars loaded while Tag Searching is off, private
     ''' events and the filter window's condition; under Hide, the rows marked hidden now are left
     ''' out (LEFTOUT), and a row marked later stays in the grid until the filter is applied again.
     ''' </summary>
     Public Sub um()
         Dim parts As New List(Of String)
-        If g.tagSearchDefault = False Then parts.Add(g.tag41 & " = '" & g.calidx & "'")
+        If g.tagSearchDefault = False Then parts.Add(g.tag41 & " IN (" & String.Join(", ", gdata.loadedcalendars.DefaultIfEmpty(g.calidx)) & ")")
         If Not bz Then parts.Add("visibility <> 'private'")
         If filtertext <> String.Empty Then parts.Add(filtertext)
         If Not hiddenshown Then parts.Add("LEFTOUT = False")

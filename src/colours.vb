@@ -34,6 +34,8 @@ Public Class colours
         visscrolly = f2.DataGridView1.FirstDisplayedScrollingRowIndex
         f2.SaveSelectedRows()
         Dim newcolor = ComboBox1.SelectedIndex
+        ' With no colour chosen (an empty list, or typed text) there is no colour id to apply.
+        If newcolor < 0 Then Exit Sub
 
         ' Rows are collected first, so the edits run over a fixed list instead of the grid's live
         ' collection.
@@ -78,6 +80,7 @@ Public Class colours
         ' The index is held as a string here, so newcolor + 1 relies on the string being converted
         ' back to a number: "2" + 1 gives 3.
         Dim newcolor As String = ComboBox1.SelectedIndex
+        If newcolor < 0 Then Exit Sub
         Dim _highlightlist As New List(Of DataRowView)
         For Each row As DataGridViewRow In f2.DataGridView1.Rows
             _highlightlist.Add(row.DataBoundItem)

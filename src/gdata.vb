@@ -62,14 +62,14 @@ Public Module gdata
     End Property
 
     ''' <summary>
-    ''' Where the old text stays: a new prefix leaves it at the end of the line, a new suffix at
-    ''' its start, and new contents replace it.
+    ''' Where the new text goes: a prefix at the start of the line, a suffix at its end, and new
+    ''' contents replace the old text.
     ''' </summary>
     Public ReadOnly Property removeFindTextWhere() As String
         Get
             Select Case g_prefixsuffix
-                Case "Replace Prefix" : Return "End of line"
-                Case "Replace Suffix" : Return "Start of line"
+                Case "Replace Prefix" : Return "Start of line"
+                Case "Replace Suffix" : Return "End of line"
                 Case Else : Return "Anywhere"
             End Select
         End Get

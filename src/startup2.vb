@@ -496,7 +496,8 @@ Public Class startup2
 
             g.calitem.Clear()
 
-            g.hidenoninvites = CheckBox2.Checked
+            ' The window's controls are read on its own thread.
+            g.hidenoninvites = Me.Invoke(New Func(Of Boolean)(Function() CheckBox2.Checked))
 
             Dim x As Integer = 0
 
@@ -504,7 +505,7 @@ Public Class startup2
 
             Dim cal2 As String
 
-            For Each Item0 As String In ListBox1.SelectedItems
+            For Each Item0 As String In CType(Me.Invoke(New Func(Of List(Of String))(Function() ListBox1.SelectedItems.Cast(Of String).ToList())), List(Of String))
 
                 If BackgroundWorker2.CancellationPending Then Exit For
 
@@ -533,6 +534,8 @@ Public Class startup2
 
         Catch ex As Exception
             MsgBox("Error Encountered")
+            ' A load that failed part way keeps none of its rows, so it ends as a failed load.
+            g.calitem.Clear()
         End Try
 
     End Sub
@@ -600,10 +603,9 @@ Public Class startup2
 
                 If g.tagSearchDefault = False Then
 
-                    ' After a multi-calendar load, calidx holds the index of the last selected
-                    ' title, so this filter keeps only that calendar's rows. With index 3 the
-                    ' filter reads "<column> = '3'".
-                    g.calview.RowFilter = g.tagCalendars.Columns.Item(g.tag41).ColumnName & " = '" & g.calidx & "'"
+                    ' The filter keeps the rows of every calendar chosen, which binding the grid
+                    ' noted; with indexes 0 and 3 it reads "<column> IN (0, 3)".
+                    g.calview.RowFilter = g.tagCalendars.Columns.Item(g.tag41).ColumnName & " IN (" & String.Join(", ", gdata.loadedcalendars) & ")"
 
                 End If
 
@@ -832,13 +834,13 @@ Public Class startup2
 
     ''' <summary>
     ''' KeyPreview, set in _Load, lets Enter reach this handler from any focused control. Enter
-    ''' starts the same load as Button2.
+    ''' clicks Button2, so it starts the load only while that button is enabled.
     ''' </summary>
     Private Sub KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
 
         If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Enter) Then
 
-            view4hide()
+            Button2.PerformClick()
 
         End If
 

@@ -47,7 +47,7 @@ Public Class MainWindowTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {New KeyEventArgs(k)})
     End Sub
 
-    Private Sub OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form))
+    Private Function OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form)) As Windows.Forms.Timer
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
             Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso match(x))
@@ -56,7 +56,8 @@ Public Class MainWindowTests
             act(f)
         End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Private Sub Dlg(Of T As Form)(ByVal act As Action(Of T))
         OnForm(Function(f) f.GetType() Is GetType(T), Sub(f) act(CType(f, T)))
@@ -67,14 +68,14 @@ Public Class MainWindowTests
     End Function
 
     ' Answers Mono's save dialog with the path, or cancels it.
-    Private Sub SaveAs(ByVal path As String)
+    Private Function SaveAs(ByVal path As String) As Windows.Forms.Timer
         Dim save = Function(f As Form) All(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
-        OnForm(Function(f) save(f) IsNot Nothing, Sub(f)
+        Return OnForm(Function(f) save(f) IsNot Nothing, Sub(f)
             If path Is Nothing Then f.Close() : Return
             All(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
             save(f).PerformClick()
         End Sub)
-    End Sub
+    End Function
 
     Private Sub Replace(ByVal area As String, ByVal find As String, ByVal by As String, Optional ByVal where As Integer = 0, Optional ByVal all As Boolean = True, Optional ByVal cancel As Boolean = False)
         Dlg(Of searchreplace)(Sub(s)
@@ -93,9 +94,8 @@ Public Class MainWindowTests
             Pick("Dentist", "Quarterly review")
             m.永久删除这些事件ToolStripMenuItem.PerformClick()
             Assert.Equal("6 Events on-screen / 0 hidden (0 updated) / 0 marked-for-deletion / -1 events changed / 0 hidden (1 updated) / 0 hidden (0 updated)", Labels())
-            Pick("Team stand-up")
-            m.撤消隐藏ToolStripMenuItem.PerformClick()
-            Assert.StartsWith("6 Events on-screen / 1 hidden (1 updated)", Labels())
+            m.隐藏ToolStripMenuItem.PerformClick()
+            Assert.StartsWith("6 Events on-screen / 6 hidden (6 updated)", Labels())
         End Sub)
     End Sub
 
@@ -114,9 +114,12 @@ Public Class MainWindowTests
                 Assert.Contains("""Dentist"",""12 High Street, London"",""popup 30""", lines)
                 Assert.Contains("""Team stand-up"","""",""default""", lines)
             Next
-            SaveAs(Nothing)
+            Dim unsaved As String = IO.Path.GetTempFileName() & ".csv"
+            Dim save As Windows.Forms.Timer = SaveAs(unsaved)
             Call New Form1().ExportAsCSVToolStripMenuItem.PerformClick()
+            save.Stop()
             Assert.Equal({"Error: Possibly Cannot change column format to string while datagridview has data."}, Ui.Messages.ToArray())
+            Assert.False(IO.File.Exists(unsaved))
         End Sub)
     End Sub
 
@@ -316,6 +319,9 @@ Public Class MainWindowTests
             w.Button2.PerformClick()
             Assert.Equal({"3", "5", "", "5"}, {"Dentist", "Team stand-up", "Sprint planning", "Quarterly review"}.Select(Function(t) CStr(Row(t)("coloridx"))).ToArray())
             Assert.False(Row("Quarterly review")("modified?"))
+            w.ComboBox1.SelectedIndex = -1
+            w.Button1.PerformClick() : w.Button2.PerformClick()
+            Assert.Equal({"3", "5"}, {Row("Dentist")("coloridx"), Row("Team stand-up")("coloridx")})
             Key(w, Keys.Escape)
             Assert.True(w.IsDisposed)
         End Sub)
@@ -327,20 +333,24 @@ Public Class MainWindowTests
             Load()
             Row("Dentist")("PAST") = True
             m.标记为不在同步ToolStripMenuItem1.PerformClick()
+            m.标记为不在同步ToolStripMenuItem1.PerformClick()
             Assert.Equal(7, g.calitem.Select("NOTINSYNC").Length)
             Pick("Christmas party")
             m.撤消标记为不在同步ToolStripMenuItem1.PerformClick()
             Assert.Equal("White", Row("Christmas party")("BACKCOLOR"))
+            m.撤消标记为不在同步ToolStripMenuItem1.PerformClick()
+            Assert.Equal(6, g.calitem.Select("NOTINSYNC").Length)
+            m.隐藏ToolStripMenuItem.PerformClick()
             m.隐藏ToolStripMenuItem.PerformClick()
             Pick("Team stand-up")
             m.撤消隐藏ToolStripMenuItem.PerformClick()
             Assert.Equal("WhiteSmoke", Row("Team stand-up")("BACKCOLOR"))
+            m.撤消隐藏ToolStripMenuItem.PerformClick()
             m.DataGridView1.CurrentCell = m.DataGridView1.Rows(2).Cells("description")
             m.HideToolStripMenuItem.PerformClick()
             Assert.Equal({"Team stand-up", "Dentist"}, Shown())
             Row("Dentist")("PAST") = False
-            Pick("Team stand-up", "Dentist")
-            m.撤消隐藏ToolStripMenuItem.PerformClick()
+            m.隐藏ToolStripMenuItem.PerformClick()
             m.HideToolStripMenuItem.PerformClick()
             Assert.Empty(Shown())
             m.ShowToolStripMenuItem1.PerformClick()
@@ -349,10 +359,12 @@ Public Class MainWindowTests
             Pick("Team stand-up")
             m.永久删除这些事件ToolStripMenuItem.PerformClick()
             Assert.True(Row("Team stand-up")("deleted") AndAlso Row("Team stand-up")("TITLE") = "MsgOnePendingEvent")
-            For Each item In {m.撤消永久删除ToolStripMenuItem, m.永久删除ToolStripMenuItem, m.撤消永久删除这些事件ToolStripMenuItem}
-                item.PerformClick()
-            Next
+            m.撤消永久删除ToolStripMenuItem.PerformClick()
+            Assert.False(Row("Team stand-up")("deleted") OrElse Row("Team stand-up")("TITLE") <> "Team stand-up")
+            m.永久删除ToolStripMenuItem.PerformClick()
             Assert.Equal(7, g.calitem.Select("deleted").Length)
+            m.撤消永久删除这些事件ToolStripMenuItem.PerformClick()
+            Assert.Empty(g.calitem.Select("deleted OR TITLE <> INITITL"))
             m.CalendarPickerToolStripMenuItem.PerformClick()
             Assert.True(gcaltoolkit.My.MyProject.Forms.startup2.Visible AndAlso Not m.Visible)
             m.Show()
@@ -392,8 +404,7 @@ Public Class MainWindowTests
             Ui.Answers.Enqueue("No")
             m.SetCalendarShareSettingsToolStripMenuItem.PerformClick()
             Assert.DoesNotContain("default=reader", rules())
-            Pick("Dentist")
-            m.撤消隐藏ToolStripMenuItem.PerformClick()
+            Row("Dentist")("HIDDEN") = True
             m.HideToolStripMenuItem.PerformClick()
             Dim listed As Integer
             Dlg(Of EventPicker)(Sub(w)

@@ -44,13 +44,13 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub Load_WithTagSearchingOff_ShowsOnlyTheLastChosenCalendar()
+    Public Sub Load_WithTagSearchingOff_ShowsEveryChosenCalendar()
         Ui.Run(Sub()
                    Ui.Connect()
                    forms.startup2.ListBox1.SetSelected(1, True)
                    forms.startup2.Button2.PerformClick()
                    Ui.WaitFor(Function() forms.Form1.Visible)
-                   Assert.Equal(3, forms.Form1.DataGridView1.Rows.Count)
+                   Assert.Equal(8, forms.Form1.DataGridView1.Rows.Count)
                    Assert.False(forms.Form1.DataGridView1.Columns(g.tag43).Visible)
                End Sub)
     End Sub
@@ -64,10 +64,28 @@ Public Class StartupTests
                    forms.form4.CheckBox1.Checked = False
                    forms.form4.Button1.PerformClick()
                    Assert.Equal("Team Planning", forms.startup2.ListBox1.Items(0))
+                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(forms.startup2, {New KeyEventArgs(Keys.Enter)})
+                   Assert.True(forms.startup2.ListBox1.Enabled AndAlso forms.startup2.Button1.Enabled)
                    forms.startup2.Button1.PerformClick()
                    Assert.True(forms.Form1.Visible)
                    Assert.Equal(3, forms.Form1.DataGridView1.Rows.Count)
                    Assert.Equal("Team Planning", CStr(forms.Form1.DataGridView1.Rows(0).Cells(g.tag48).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Load_ThatFailsPartWay_KeepsNoRowAndStaysInThePicker()
+        Ui.Run(Sub()
+                   Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
+                   IO.File.WriteAllText(store, IO.File.ReadAllText(store).Replace("""Sprint planning"" startDateTime=", """Sprint planning"" startDateTime=""soon"" was="))
+                   Ui.Connect()
+                   Dim picker As startup2 = forms.startup2
+                   picker.ListBox1.SetSelected(1, True)
+                   picker.Button2.PerformClick()
+                   Ui.WaitFor(Function() Not picker.Button4.Visible)
+                   Assert.Equal({"Error Encountered"}, Ui.Messages.ToArray())
+                   Assert.Equal(0, g.calitem.Rows.Count)
+                   Assert.True(picker.Visible AndAlso picker.Button2.Enabled)
                End Sub)
     End Sub
 

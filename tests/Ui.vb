@@ -91,8 +91,7 @@ Public Module Ui
 
     ''' <summary>
     ''' Connects from the Options window and loads the named calendars (all of them when none are
-    ''' named) for today plus or minus three months, with Tag Searching on so that every loaded
-    ''' calendar shows; returns the main window.
+    ''' named) for today plus or minus three months, with Tag Searching on; returns the main window.
     ''' </summary>
     Public Function ConnectAndLoad(ByVal ParamArray titles As String()) As gcaltoolkit.Form1
         Dim forms = gcaltoolkit.My.MyProject.Forms
