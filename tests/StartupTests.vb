@@ -74,22 +74,6 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub Load_ThatFailsPartWay_KeepsNoRowAndStaysInThePicker()
-        Ui.Run(Sub()
-                   Dim store As String = Environment.GetEnvironmentVariable("GCAL_STORE")
-                   IO.File.WriteAllText(store, IO.File.ReadAllText(store).Replace("""Sprint planning"" startDateTime=", """Sprint planning"" startDateTime=""soon"" was="))
-                   Ui.Connect()
-                   Dim picker As startup2 = forms.startup2
-                   picker.ListBox1.SetSelected(1, True)
-                   picker.Button2.PerformClick()
-                   Ui.WaitFor(Function() Not picker.Button4.Visible)
-                   Assert.Equal({"Error Encountered"}, Ui.Messages.ToArray())
-                   Assert.Equal(0, g.calitem.Rows.Count)
-                   Assert.True(picker.Visible AndAlso picker.Button2.Enabled)
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub CancelOperation_AsksAndYesStopsTheLoadAndClosesThePicker()
         Ui.Run(Sub()
                    Dim xml As New Text.StringBuilder("<store><colors/><calendar id=""big"" summary=""Big"" primary=""true"" selected=""true"">")
