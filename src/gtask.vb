@@ -1,5 +1,5 @@
 ''' <summary>
-''' The task-mark columns of the events table that Form1.3 keeps consistent and colours. Task,
+''' The task-mark columns of the events table that the main window keeps consistent and colours. Task,
 ''' details, notes and color are the event's title, description, location and html colour.
 ''' </summary>
 Public Module gtask

@@ -1,7 +1,7 @@
 Imports gcaltoolkit
 
 ''' <summary>
-''' Issue 3: the main window's totals, export, search and replace, filter, marks, toggles, columns,
+''' The main window's totals, export, search and replace, filter, marks, toggles, columns,
 ''' keys, colours and sharing, on Alice and Team Planning loaded from the sample store.
 ''' </summary>
 Public Class MainWindowTests

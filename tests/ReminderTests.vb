@@ -1,7 +1,7 @@
 Imports gcaltoolkit
 
 ''' <summary>
-''' Issue 4: the Reminders menu of the main window (Form1.7) and the reminder columns it works on.
+''' The Reminders menu of the main window and the reminder columns it works on.
 ''' </summary>
 Public Class ReminderTests
     Implements IDisposable

@@ -1,7 +1,7 @@
 Imports gcaltoolkit
 
 ''' <summary>
-''' Issue 2: start, connect, the calendar picker and loading events into the main window.
+''' Start, connect, the calendar picker and loading events into the main window.
 ''' </summary>
 Public Class StartupTests
 

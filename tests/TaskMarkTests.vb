@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports gcaltoolkit
 
 ''' <summary>
-''' Issue 6: the task marks of Form1.3, ticked and painted on the main window's grid.
+''' The task marks, ticked and painted on the main window's grid.
 ''' </summary>
 Public Class TaskMarkTests
     Implements IDisposable

@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports gcaltoolkit
 
 ''' <summary>
-''' Issue 5: the time sheet (Form1.4): the customer status painting, the preview, the update worker
+''' The time sheet: the customer status painting, the preview, the update worker
 ''' and the start and end pickers.
 ''' </summary>
 Public Class TimeSheetTests
