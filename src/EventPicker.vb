@@ -21,7 +21,7 @@ Public Class EventPicker
     Private Sub EventPicker_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Return
         EventsListBox.Items.Clear()
-        For Each row As DataGridViewRow In f2.DataGridView1.Rows
+        For Each row As DataGridViewRow In Form1.DataGridView1.Rows
             Dim rv As DataRowView = row.DataBoundItem
             EventsListBox.Items.Add(rv("description") & "   " & If(IsDBNull(rv("start")), String.Empty, CDate(rv("start")).ToString("g")))
         Next
@@ -31,9 +31,9 @@ Public Class EventPicker
     Private Sub PickButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PickButton.Click, EventsListBox.DoubleClick
         Dim index As Integer = EventsListBox.SelectedIndex
         If index < 0 Then Return
-        f2.DataGridView1.ClearSelection()
-        f2.DataGridView1.Rows(index).Selected = True
-        f2.DataGridView1.FirstDisplayedScrollingRowIndex = index
+        Form1.DataGridView1.ClearSelection()
+        Form1.DataGridView1.Rows(index).Selected = True
+        Form1.DataGridView1.FirstDisplayedScrollingRowIndex = index
         Close()
     End Sub
 

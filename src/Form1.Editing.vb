@@ -267,10 +267,10 @@ Partial Public Class Form1
 
     Private Sub ShiftDatesToNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShiftDatesToNowToolStripMenuItem.Click
         Try
-            ' Flips the setting, saves it to common.properties and mirrors it in the menu check
+            ' Flips the setting, saves it to My.Settings and mirrors it in the menu check
             ' state.
             lk = Not lk
-            common.properties("shiftDatesToNowToolStripMenuItem") = lk
+            My.Settings("shiftDatesToNowToolStripMenuItem") = lk
             If lk = True Then
                 ShiftDatesToNowToolStripMenuItem.CheckState = CheckState.Checked
             Else
@@ -285,7 +285,7 @@ Partial Public Class Form1
     Private Sub EnableTimesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableTimesToolStripMenuItem.Click
         Try
             gdata.timeish = Not gdata.timeish
-            common.properties("combineTimesAndDates") = gdata.timeish
+            My.Settings("combineTimesAndDates") = gdata.timeish
             If gdata.timeish = True Then
                 EnableTimesToolStripMenuItem.CheckState = CheckState.Checked
             Else
@@ -317,7 +317,7 @@ Partial Public Class Form1
                 result = MsgBox(message, style, title)
                 If result = MsgBoxResult.Yes Then
                     lm = Not lm
-                    common.properties("keepDuration") = lm
+                    My.Settings("keepDuration") = lm
                     If lm = True Then
                         KeepDurationToolStripMenuItem.CheckState = CheckState.Checked
                     Else
@@ -326,7 +326,7 @@ Partial Public Class Form1
                 End If
             Else
                 lm = Not lm
-                common.properties("keepDuration") = lm
+                My.Settings("keepDuration") = lm
                 If lm = True Then
                     KeepDurationToolStripMenuItem.CheckState = CheckState.Checked
                 Else
@@ -523,7 +523,7 @@ Partial Public Class Form1
 
         Try
             ku = Not ku
-            common.properties("showToolTips") = ku
+            My.Settings("showToolTips") = ku
 
             If ku = True Then
                 ToolTip1.Active = True

@@ -18,14 +18,14 @@ Partial Public Class Form1
                     If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
                     ' The setting is stored before the rows are settled, and updatetotals runs
                     ' last so the counts match the new state.
-                    d.ci()("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
+                    My.Settings("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
                 Else
                     Return
                 End If
             Else
                 a.bz = Not a.bz
                 If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
-                d.ci()("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
+                My.Settings("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
             End If
         Catch ex As Exception
         End Try
@@ -36,7 +36,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub IndividualSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem.Click
-        f.uz().en().ShowDialog()
+        IndividualSharing.ShowDialog()
     End Sub
 
     Private Sub ShowToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ShowToolStripMenuItem1.Click
@@ -60,7 +60,7 @@ Partial Public Class Form1
             ' Only the stored setting and the check mark change here. The grid is not refreshed
             ' and totals are not recounted.
             lj = Not lj
-            d.ci()("HideInSync") = lj
+            My.Settings("HideInSync") = lj
             If lj Then 隐藏ToolStripMenuItem1.CheckState = CheckState.Checked Else 隐藏ToolStripMenuItem1.CheckState = CheckState.Unchecked
         Catch ex As Exception
 
@@ -407,19 +407,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub IndividualSharingToolStripMenuItem2_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem2.Click
-        f.uz().vf().ShowDialog()
+        IndividualSharing.ShowDialog()
     End Sub
 
     Private Sub SpecialSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SpecialSharingToolStripMenuItem.Click
-        f.uz().vl().ShowDialog()
+        SpecialSharing.ShowDialog()
     End Sub
 
     Private Sub IndividualSharingToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem1.Click
-        f.uz().vj().ShowDialog()
+        IndividualSharing.ShowDialog()
     End Sub
 
     Private Sub EventPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles EventPickerToolStripMenuItem.Click
-        f.uz().ve().ShowDialog()
+        EventPicker.ShowDialog()
     End Sub
 
 End Class

@@ -7,12 +7,12 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DataGridView1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.DataSourceChanged
         If DataGridView1.DataSource Is Nothing OrElse Not DataGridView1.Columns.Contains("ch") Then Return
-        ku = CBool(common.properties("showToolTips"))
-        lk = CBool(common.properties("shiftDatesToNowToolStripMenuItem"))
-        lm = CBool(common.properties("keepDuration"))
-        gdata.timeish = CBool(common.properties("combineTimesAndDates"))
-        lj = CBool(d.ci()("HideInSync"))
-        a.bz = CBool(d.ci()("ShowPrivate"))
+        ku = CBool(My.Settings("showToolTips"))
+        lk = CBool(My.Settings("shiftDatesToNowToolStripMenuItem"))
+        lm = CBool(My.Settings("keepDuration"))
+        gdata.timeish = CBool(My.Settings("combineTimesAndDates"))
+        lj = CBool(My.Settings("HideInSync"))
+        a.bz = CBool(My.Settings("ShowPrivate"))
         lo = Not DataGridView1.ReadOnly
         ' Under Mono a cell being edited writes its old text back over the row whenever the rows
         ' are committed, so a cell is edited from a keystroke or F2 rather than on entering it.

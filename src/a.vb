@@ -40,7 +40,7 @@ Public Module a
         ' Under Mono a grid left with no rows keeps its old current cell and then misses the
         ' rows that come back, so the current cell is let go first. The view shows no rows while
         ' LEFTOUT is set, so the grid rebuilds its rows once.
-        f2.DataGridView1.CurrentCell = Nothing
+        Form1.DataGridView1.CurrentCell = Nothing
         g.calview.RowStateFilter = DataViewRowState.None
         For Each row As DataRow In g.calitem.Rows
             row("LEFTOUT") = Not hiddenshown AndAlso row("HIDDEN")
@@ -89,54 +89,8 @@ Public Module a
     ''' Back to the calendar picker.
     ''' </summary>
     Public Sub ur()
-        f2.Hide()
+        Form1.Hide()
         startup2.Show()
     End Sub
-
-End Module
-
-''' <summary>
-''' The settings store under the name the marks use.
-''' </summary>
-Public Module d
-
-    Friend Function ci() As My.MySettings
-        Return My.Settings
-    End Function
-
-End Module
-
-''' <summary>
-''' The main window's sharing and event picking windows.
-''' </summary>
-Public Module f
-
-    Public Function uz() As uzwindows
-        Return New uzwindows
-    End Function
-
-    Public Class uzwindows
-
-        Public Function en() As IndividualSharing
-            Return My.Forms.IndividualSharing
-        End Function
-
-        Public Function vf() As IndividualSharing
-            Return My.Forms.IndividualSharing
-        End Function
-
-        Public Function vj() As IndividualSharing
-            Return My.Forms.IndividualSharing
-        End Function
-
-        Public Function vl() As SpecialSharing
-            Return My.Forms.SpecialSharing
-        End Function
-
-        Public Function ve() As EventPicker
-            Return My.Forms.EventPicker
-        End Function
-
-    End Class
 
 End Module

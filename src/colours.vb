@@ -31,8 +31,8 @@ Public Class colours
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The scroll position and selection are saved here and restored after the refresh.
-        visscrolly = f2.DataGridView1.FirstDisplayedScrollingRowIndex
-        f2.SaveSelectedRows()
+        visscrolly = Form1.DataGridView1.FirstDisplayedScrollingRowIndex
+        Form1.SaveSelectedRows()
         Dim newcolor = ComboBox1.SelectedIndex
         ' With no colour chosen (an empty list, or typed text) there is no colour id to apply.
         If newcolor < 0 Then Exit Sub
@@ -40,7 +40,7 @@ Public Class colours
         ' Rows are collected first, so the edits run over a fixed list instead of the grid's live
         ' collection.
         Dim _highlightlist As New List(Of DataRowView)
-        For Each row As DataGridViewRow In f2.DataGridView1.SelectedRows
+        For Each row As DataGridViewRow In Form1.DataGridView1.SelectedRows
             _highlightlist.Add(row.DataBoundItem)
         Next
         For Each _tagged As DataRowView In _highlightlist
@@ -66,23 +66,23 @@ Public Class colours
 
         Next
         ' Changes are tracked through the "modified?" column, not the DataRow state.
-        g.MAIN.AcceptChanges()
+        g.calitem.AcceptChanges()
         ' And apply them again...
-        f2.DataGridView1.FirstDisplayedScrollingRowIndex = visscrolly
-        f2.RestoreSelectedRows()
-        f2.DataGridView1.Refresh()
-        f2.updatetotals()
+        Form1.DataGridView1.FirstDisplayedScrollingRowIndex = visscrolly
+        Form1.RestoreSelectedRows()
+        Form1.DataGridView1.Refresh()
+        Form1.updatetotals()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        visscrolly = f2.DataGridView1.FirstDisplayedScrollingRowIndex
-        f2.SaveSelectedRows()
+        visscrolly = Form1.DataGridView1.FirstDisplayedScrollingRowIndex
+        Form1.SaveSelectedRows()
         ' The index is held as a string here, so newcolor + 1 relies on the string being converted
         ' back to a number: "2" + 1 gives 3.
         Dim newcolor As String = ComboBox1.SelectedIndex
         If newcolor < 0 Then Exit Sub
         Dim _highlightlist As New List(Of DataRowView)
-        For Each row As DataGridViewRow In f2.DataGridView1.Rows
+        For Each row As DataGridViewRow In Form1.DataGridView1.Rows
             _highlightlist.Add(row.DataBoundItem)
         Next
         For Each _tagged As DataRowView In _highlightlist
@@ -101,12 +101,12 @@ Public Class colours
             End If
 
         Next
-        g.MAIN.AcceptChanges()
+        g.calitem.AcceptChanges()
         ' And apply them again...
-        f2.DataGridView1.FirstDisplayedScrollingRowIndex = visscrolly
-        f2.RestoreSelectedRows()
-        f2.DataGridView1.Refresh()
-        f2.updatetotals()
+        Form1.DataGridView1.FirstDisplayedScrollingRowIndex = visscrolly
+        Form1.RestoreSelectedRows()
+        Form1.DataGridView1.Refresh()
+        Form1.updatetotals()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

@@ -26,7 +26,7 @@ Public Class frmAdvancedFilter
     Private Sub frmAdvancedFilter_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Return
         ColumnComboBox.Items.Clear()
-        For Each column As DataGridViewColumn In f2.DataGridView1.Columns
+        For Each column As DataGridViewColumn In Form1.DataGridView1.Columns
             If column.Visible Then ColumnComboBox.Items.Add(column)
         Next
         If ColumnComboBox.Items.Count > 0 Then ColumnComboBox.SelectedIndex = 0

@@ -60,15 +60,6 @@ Public Module g
     End Property
 
     ''' <summary>
-    ''' The events table under its other name.
-    ''' </summary>
-    Public ReadOnly Property MAIN() As DataTable
-        Get
-            Return calitem
-        End Get
-    End Property
-
-    ''' <summary>
     ''' Opens the calendar service and reads the account's calendars, colour palettes and primary
     ''' calendar. The primary calendar's archive folder is created here.
     ''' </summary>

@@ -105,15 +105,15 @@ Public Module gdata
     ''' </summary>
     Public Sub Reload()
         Try
-            f2.DataGridView1.CurrentCell = Nothing
+            Form1.DataGridView1.CurrentCell = Nothing
             g.calitem.Clear()
             For Each idx As Integer In loadedcalendars
                 g.DataImportListView(idx)
             Next
             g.SortGroupings()
             g.calitem.AcceptChanges()
-            f2.RefreshTimeColumns()
-            f2.updatetotals()
+            Form1.RefreshTimeColumns()
+            Form1.updatetotals()
         Catch ex As Exception
             MsgBox("Error reloading the calendars: " & ex.Message)
         End Try

@@ -10,7 +10,7 @@ Public Class searchreplace
         ' window leaves it False.
         g_DidWeImplementChanges = False
 
-        Dim ToolTipOption As Boolean = UserSettings()(0)
+        Dim ToolTipOption As Boolean = My.Settings("showToolTips")
 
         If ToolTipOption = True Then
             ToolTip2.Active = True
