@@ -9,30 +9,30 @@ Partial Public Class Form1
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 选择ToolStripMenuItem.Click
         Try
-            ' When a.ao is set, the toggle needs a Yes answer. DefaultButton2 makes No the
-            ' default, so pressing Enter cancels and nothing changes.
-            If a.ao Then
+            ' When gview.askshowprivate is set, the toggle needs a Yes answer. DefaultButton2
+            ' makes No the default, so pressing Enter cancels and nothing changes.
+            If gview.askshowprivate Then
                 If (MsgBox("MsgHideStuff", _
                            CType(vbYesNo + MsgBoxStyle.DefaultButton2, Microsoft.VisualBasic.MsgBoxStyle), "Show/Hide request") = MsgBoxResult.Yes) Then
-                    a.bz = Not a.bz
-                    If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
+                    gview.showprivate = Not gview.showprivate
+                    If gview.showprivate Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
                     ' The setting is stored before the rows are settled, and updatetotals runs
                     ' last so the counts match the new state.
-                    My.Settings("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
+                    My.Settings("ShowPrivate") = gview.showprivate : gview.ApplyRowFilter() : g.calitem.AcceptChanges() : updatetotals()
                 Else
                     Return
                 End If
             Else
-                a.bz = Not a.bz
-                If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
-                My.Settings("ShowPrivate") = a.bz : a.um() : a.ai.AcceptChanges() : updatetotals()
+                gview.showprivate = Not gview.showprivate
+                If gview.showprivate Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
+                My.Settings("ShowPrivate") = gview.showprivate : gview.ApplyRowFilter() : g.calitem.AcceptChanges() : updatetotals()
             End If
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub SetCalendarShareSettingsToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SetCalendarShareSettingsToolStripMenuItem.Click
-        a.up()
+        gview.SetCalendarShareSettings()
     End Sub
 
     Private Sub IndividualSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem.Click
@@ -40,11 +40,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ShowToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ShowToolStripMenuItem1.Click
-        a.cd()
+        gview.ShowHidden()
     End Sub
 
     Private Sub HideToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles HideToolStripMenuItem.Click
-        a.ce()
+        gview.HideHidden()
     End Sub
 
     Private Sub ExitToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ExitToolStripMenuItem.Click
@@ -52,7 +52,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CalendarPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles CalendarPickerToolStripMenuItem.Click
-        a.ur()
+        gview.ShowCalendarPicker()
     End Sub
 
     Private Sub 隐藏ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem1.Click
@@ -73,7 +73,7 @@ Partial Public Class Form1
     Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Collect the row views of the grid
         Dim tmpar As New Generic.List(Of DataRowView)
@@ -105,11 +105,11 @@ Partial Public Class Form1
 
         Next
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
         ' The scroll position and selection saved at the start are put back only after all edits
         ' are accepted, and totals are recounted last.
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -120,7 +120,7 @@ Partial Public Class Form1
     Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Collect the row views of the selected rows
         Dim tmpar As New Generic.List(Of DataRowView)
@@ -145,9 +145,9 @@ Partial Public Class Form1
 
         Next
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -157,7 +157,7 @@ Partial Public Class Form1
     Private Sub 隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Collect the row views of the grid
         Dim tmpar As New Generic.List(Of DataRowView)
@@ -184,9 +184,9 @@ Partial Public Class Form1
 
         Next
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -197,7 +197,7 @@ Partial Public Class Form1
     Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Collect the row views of the selected rows
         Dim tmpar As New Generic.List(Of DataRowView)
@@ -222,9 +222,9 @@ Partial Public Class Form1
 
         Next
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class Form1
     Private Sub 永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Make the title column editable during the cycle.
         agendadata.Columns("TITLE").ReadOnly = False
@@ -268,9 +268,9 @@ Partial Public Class Form1
         ' Make the title column read-only again.
         agendadata.Columns("TITLE").ReadOnly = True
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -281,7 +281,7 @@ Partial Public Class Form1
     Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Make the title column editable during the cycle.
         agendadata.Columns("TITLE").ReadOnly = False
@@ -312,9 +312,9 @@ Partial Public Class Form1
         ' Make the title column read-only again.
         agendadata.Columns("TITLE").ReadOnly = True
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -325,7 +325,7 @@ Partial Public Class Form1
     Private Sub 永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Make the title column editable during the cycle.
         agendadata.Columns("TITLE").ReadOnly = False
@@ -356,9 +356,9 @@ Partial Public Class Form1
         ' Make the title column read-only again.
         agendadata.Columns("TITLE").ReadOnly = True
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 
@@ -369,7 +369,7 @@ Partial Public Class Form1
     Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
-        a.am = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
 
         ' Make the title column editable during the cycle.
         agendadata.Columns("TITLE").ReadOnly = False
@@ -400,9 +400,9 @@ Partial Public Class Form1
         ' Make the title column read-only again.
         agendadata.Columns("TITLE").ReadOnly = True
 
-        a.ai.AcceptChanges()
+        g.calitem.AcceptChanges()
 
-        agendadata.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
+        agendadata.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : agendadata.Refresh() : updatetotals()
 
     End Sub
 

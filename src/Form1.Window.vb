@@ -12,12 +12,12 @@ Partial Public Class Form1
         lm = CBool(My.Settings("keepDuration"))
         gdata.timeish = CBool(My.Settings("combineTimesAndDates"))
         lj = CBool(My.Settings("HideInSync"))
-        a.bz = CBool(My.Settings("ShowPrivate"))
+        gview.showprivate = CBool(My.Settings("ShowPrivate"))
         lo = Not DataGridView1.ReadOnly
         ' Under Mono a cell being edited writes its old text back over the row whenever the rows
         ' are committed, so a cell is edited from a keystroke or F2 rather than on entering it.
         DataGridView1.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
-        a.filtertext = String.Empty
+        gview.filtertext = String.Empty
         ' Every calendar chosen in the picker, also one with no event in the range; an archive's own.
         If g.AreWeGroup Then
             gdata.loadedcalendars = startup2.ListBox1.SelectedItems.Cast(Of String).Select(Function(t) g.groupCalendarNames.FindLastIndex(Function(c) c.Title = t)).ToList()
@@ -28,7 +28,7 @@ Partial Public Class Form1
         UpdateColumnVisibility()
         UpdateColumns()
         UpdateCheckMenus()
-        If a.bz Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
+        If gview.showprivate Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
         If gdata.timeish Then EnableTimesToolStripMenuItem.CheckState = CheckState.Checked Else EnableTimesToolStripMenuItem.CheckState = CheckState.Unchecked
 
         For i As Integer = 0 To gdata.shortcolumns.GetUpperBound(0)
@@ -54,7 +54,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Form1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible OrElse DataGridView1.DataSource Is Nothing OrElse DataGridView1.DataSource IsNot g.calview Then Return
-        a.um()
+        gview.ApplyRowFilter()
         DataGridView1.PerformLayout()
     End Sub
 
@@ -122,14 +122,14 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DeleteSelectedRows()
         If Not KeysOnRows() OrElse DataGridView1.SelectedRows.Count = 0 Then Return
-        a.am = DataGridView1.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
+        gview.firstdisplayedrow = DataGridView1.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
         For Each row As DataRow In BoundRows(DataGridView1.SelectedRows)
             If row("PAST") = False And row("DONE") = False And row("PENDING") = False Then
                 row("deleted") = True : row("BACKCOLOR") = "WhiteSmoke" : row("SELECT") = False
             End If
         Next
         gdata.dt.AcceptChanges()
-        DataGridView1.FirstDisplayedScrollingRowIndex = a.am : RestoreSelectedRows() : updatetotals()
+        DataGridView1.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow : RestoreSelectedRows() : updatetotals()
     End Sub
 
     ''' <summary>

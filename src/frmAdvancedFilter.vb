@@ -36,15 +36,15 @@ Public Class frmAdvancedFilter
     Private Sub FilterButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterButton.Click
         Dim column As DataGridViewColumn = ColumnComboBox.SelectedItem
         If column Is Nothing Then Return
-        a.filtertext = "Convert([" & column.DataPropertyName & "], 'System.String') LIKE '%" & Form1.EscapeLikeValue(FilterTextBox.Text) & "%'"
-        a.um()
+        gview.filtertext = "Convert([" & column.DataPropertyName & "], 'System.String') LIKE '%" & Form1.EscapeLikeValue(FilterTextBox.Text) & "%'"
+        gview.ApplyRowFilter()
         Close()
     End Sub
 
     Private Sub ClearButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         FilterTextBox.Text = String.Empty
-        a.filtertext = String.Empty
-        a.um()
+        gview.filtertext = String.Empty
+        gview.ApplyRowFilter()
         Close()
     End Sub
 

@@ -4,37 +4,28 @@ Imports Google.Apis.Calendar.v3.Data
 ''' The main window's row filter, its Show private flag, the loaded calendar's share settings and
 ''' the way back to the calendar picker.
 ''' </summary>
-Public Module a
+Public Module gview
 
     ' Private events are shown (the ShowPrivate setting).
-    Public bz As Boolean
+    Public showprivate As Boolean
     ' Show private asks before it changes.
-    Public ao As Boolean = True
+    Public askshowprivate As Boolean = True
     ' The grid's first shown row, kept while rows are marked.
-    Public am As Integer
+    Public firstdisplayedrow As Integer
     ' Rows marked HIDDEN are shown (Show) or left out of the grid (Hide).
     Public hiddenshown As Boolean = True
     ' The filter window's condition, or empty.
     Public filtertext As String = String.Empty
 
     ''' <summary>
-    ''' The events table under the name the marks use.
-    ''' </summary>
-    Public ReadOnly Property ai() As DataTable
-        Get
-            Return g.calitem
-        End Get
-    End Property
-
-    ''' <summary>
     ''' Re-applies the row filter: the calendars loaded while Tag Searching is off, private
     ''' events and the filter window's condition; under Hide, the rows marked hidden now are left
     ''' out (LEFTOUT), and a row marked later stays in the grid until the filter is applied again.
     ''' </summary>
-    Public Sub um()
+    Public Sub ApplyRowFilter()
         Dim parts As New List(Of String)
         If g.tagSearchDefault = False Then parts.Add(g.tag41 & " IN (" & String.Join(", ", gdata.loadedcalendars.DefaultIfEmpty(g.calidx)) & ")")
-        If Not bz Then parts.Add("visibility <> 'private'")
+        If Not showprivate Then parts.Add("visibility <> 'private'")
         If filtertext <> String.Empty Then parts.Add(filtertext)
         If Not hiddenshown Then parts.Add("LEFTOUT = False")
         ' Under Mono a grid left with no rows keeps its old current cell and then misses the
@@ -50,10 +41,10 @@ Public Module a
     End Sub
 
     ''' <summary>
-    ''' SetCalendarShareSettings: shows who the loaded calendar is shared with and makes it public
+    ''' Shows who the loaded calendar is shared with and makes it public
     ''' (Yes) or not public (No).
     ''' </summary>
-    Public Sub up()
+    Public Sub SetCalendarShareSettings()
         Try
             Dim calendar As shelfcalendarTitles2 = g.groupCalendarNames.Item(g.calidx)
             Dim rules As IList(Of AclRule) = g.calTasks.Acl.List(calendar.Id).Fetch().Items
@@ -72,23 +63,23 @@ Public Module a
     ''' <summary>
     ''' Show: rows marked hidden are shown again.
     ''' </summary>
-    Public Sub cd()
+    Public Sub ShowHidden()
         hiddenshown = True
-        um()
+        ApplyRowFilter()
     End Sub
 
     ''' <summary>
     ''' Hide: rows marked hidden are left out.
     ''' </summary>
-    Public Sub ce()
+    Public Sub HideHidden()
         hiddenshown = False
-        um()
+        ApplyRowFilter()
     End Sub
 
     ''' <summary>
     ''' Back to the calendar picker.
     ''' </summary>
-    Public Sub ur()
+    Public Sub ShowCalendarPicker()
         Form1.Hide()
         startup2.Show()
     End Sub
