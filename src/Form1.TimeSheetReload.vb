@@ -59,7 +59,7 @@ Partial Public Class Form1
         TimeSheet_DataGridView.CurrentCell = Nothing
         TimeSheetView.RowStateFilter = DataViewRowState.None
         For Each idx As Integer In pulledcalendars
-            For Each row As DataRow In TimeSheetTable.Select(g.tag41 & " = " & idx)
+            For Each row As DataRow In TimeSheetTable.Select(g.calendarindexcolumn & " = " & idx)
                 TimeSheetTable.Rows.Remove(row)
             Next
         Next

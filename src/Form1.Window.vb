@@ -22,7 +22,7 @@ Partial Public Class Form1
         If g.AreWeGroup Then
             gdata.loadedcalendars = startup2.ListBox1.SelectedItems.Cast(Of String).Select(Function(t) g.groupCalendarNames.FindLastIndex(Function(c) c.Title = t)).ToList()
         Else
-            gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.tag41))).Distinct().ToList()
+            gdata.loadedcalendars = gdata.dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(g.calendarindexcolumn))).Distinct().ToList()
         End If
 
         UpdateColumnVisibility()

@@ -55,7 +55,7 @@ Public Module GridHelper
     Public Const finaloverride As String = "finaloverride"
     Public Const finalcolor As String = "finalcolor"
     Public Const usecalendarcolour As String = "calendar"
-    Public Const calendarindex As String = g.tag41
+    Public Const calendarindex As String = g.calendarindexcolumn
     ' The columns the Read only, Not read only and Reminder menus show.
     Public Const readonlycolumn As String = "read only"
     Public Const notreadonlycolumn As String = "not read only"

@@ -8,24 +8,24 @@ Imports Google.Apis.Calendar.v3.Data
 Public Module g
 
     ' Setting names.
-    Public Const tag35 As String = "TagSearching"
-    Public Const tag38 As String = "ClearAfterCompletion"
+    Public Const tagsearchingsetting As String = "TagSearching"
+    Public Const clearaftercompletionsetting As String = "ClearAfterCompletion"
     ' Both the setting "list only selected calendars" and the column "the event's calendar is selected".
-    Public Const tag52 As String = "CalendarSelected"
+    Public Const calendarselected As String = "CalendarSelected"
 
     ' Column names of the events table.
-    Public Const tag18 As String = "ID"
-    Public Const tag20 As String = "Sequence"
-    Public Const tag31 As String = "Content"
-    Public Const tag40 As String = "organizer"
-    Public Const tag41 As String = "calendarindex"
-    Public Const tag43 As String = "attendees"
-    Public Const tag44 As String = "Notes Stored"
-    Public Const tag45 As String = "recurrence"
-    Public Const tag46 As String = "created"
-    Public Const tag48 As String = "Calendar Name"
-    Public Const tag50 As String = "updated"
-    Public Const tag53 As String = "hangoutLink"
+    Public Const idcolumn As String = "ID"
+    Public Const sequencecolumn As String = "Sequence"
+    Public Const contentcolumn As String = "Content"
+    Public Const organizercolumn As String = "organizer"
+    Public Const calendarindexcolumn As String = "calendarindex"
+    Public Const attendeescolumn As String = "attendees"
+    Public Const notesstoredcolumn As String = "Notes Stored"
+    Public Const recurrencecolumn As String = "recurrence"
+    Public Const createdcolumn As String = "created"
+    Public Const calendarnamecolumn As String = "Calendar Name"
+    Public Const updatedcolumn As String = "updated"
+    Public Const hangoutlinkcolumn As String = "hangoutLink"
 
     Public calTasks As CalendarService
     Public colors As Colors
@@ -90,23 +90,23 @@ Public Module g
     ''' </summary>
     Public Function GetGroupData() As DataTable
         Dim table As New DataTable("calitem")
-        For Each name As String In New String() {tag18, "description", "location", "details", "colorId", "color", tag48, tag40, tag43, tag45, tag53}
+        For Each name As String In New String() {idcolumn, "description", "location", "details", "colorId", "color", calendarnamecolumn, organizercolumn, attendeescolumn, recurrencecolumn, hangoutlinkcolumn}
             AddColumn(table, name, GetType(String), String.Empty)
         Next
         AddColumn(table, "start", GetType(Date), DBNull.Value)
         AddColumn(table, "end", GetType(Date), DBNull.Value)
         AddColumn(table, "allday", GetType(Boolean), False)
-        AddColumn(table, tag46, GetType(Date), DBNull.Value)
-        AddColumn(table, tag50, GetType(Date), DBNull.Value)
-        AddColumn(table, tag20, GetType(Integer), 0)
-        AddColumn(table, tag41, GetType(Integer), -1)
-        AddColumn(table, tag52, GetType(Boolean), False)
+        AddColumn(table, createdcolumn, GetType(Date), DBNull.Value)
+        AddColumn(table, updatedcolumn, GetType(Date), DBNull.Value)
+        AddColumn(table, sequencecolumn, GetType(Integer), 0)
+        AddColumn(table, calendarindexcolumn, GetType(Integer), -1)
+        AddColumn(table, calendarselected, GetType(Boolean), False)
         gdata.AddColumns(table)
         AddReminderColumns(table)
         timesheet.AddTimeSheetColumns(table)
         gtask.AddTaskColumns(table)
-        table.Columns.Add(tag31, GetType(String), "details")
-        table.Columns.Add(tag44, GetType(Boolean), "Len(details) > 0")
+        table.Columns.Add(contentcolumn, GetType(String), "details")
+        table.Columns.Add(notesstoredcolumn, GetType(Boolean), "Len(details) > 0")
         Return table
     End Function
 
@@ -115,9 +115,9 @@ Public Module g
     ''' </summary>
     Public Function GettagData() As DataTable
         Dim table As New DataTable("tagCalendars")
-        table.Columns.Add(tag41, GetType(Integer))
-        table.Columns.Add(tag48, GetType(String))
-        table.Columns.Add(tag52, GetType(Boolean))
+        table.Columns.Add(calendarindexcolumn, GetType(Integer))
+        table.Columns.Add(calendarnamecolumn, GetType(String))
+        table.Columns.Add(calendarselected, GetType(Boolean))
         For x As Integer = 0 To groupCalendarNames.Count - 1
             table.Rows.Add(x, groupCalendarNames.Item(x).Title, groupCalendarNames.Item(x).selected)
         Next
@@ -163,7 +163,7 @@ Public Module g
     End Function
 
     Private Sub FillRow(ByVal row As DataRow, ByVal ev As [Event], ByVal idx As Integer)
-        row(tag18) = ev.Id
+        row(idcolumn) = ev.Id
         row("description") = If(ev.Summary, String.Empty)
         row("location") = If(ev.Location, String.Empty)
         row("details") = If(ev.Description, String.Empty)
@@ -172,16 +172,16 @@ Public Module g
         row("allday") = ev.Start IsNot Nothing AndAlso Not ev.Start.DateTime.HasValue
         row("colorId") = If(ev.ColorId, String.Empty)
         If Not String.IsNullOrEmpty(ev.ColorId) AndAlso colors.Event.ContainsKey(ev.ColorId) Then row("color") = colors.Event(ev.ColorId).Background
-        row(tag48) = groupCalendarNames.Item(idx).Title
-        row(tag41) = idx
-        row(tag52) = groupCalendarNames.Item(idx).selected
-        row(tag20) = ev.Sequence.GetValueOrDefault
-        If ev.Organizer IsNot Nothing Then row(tag40) = ev.Organizer.Email
-        If ev.Attendees IsNot Nothing Then row(tag43) = String.Join(", ", ev.Attendees.Select(Function(at) at.Email))
-        If ev.Recurrence IsNot Nothing Then row(tag45) = String.Join(vbLf, ev.Recurrence)
-        row(tag53) = If(ev.HangoutLink, String.Empty)
-        If ev.Created.HasValue Then row(tag46) = ev.Created.Value
-        If ev.Updated.HasValue Then row(tag50) = ev.Updated.Value
+        row(calendarnamecolumn) = groupCalendarNames.Item(idx).Title
+        row(calendarindexcolumn) = idx
+        row(calendarselected) = groupCalendarNames.Item(idx).selected
+        row(sequencecolumn) = ev.Sequence.GetValueOrDefault
+        If ev.Organizer IsNot Nothing Then row(organizercolumn) = ev.Organizer.Email
+        If ev.Attendees IsNot Nothing Then row(attendeescolumn) = String.Join(", ", ev.Attendees.Select(Function(at) at.Email))
+        If ev.Recurrence IsNot Nothing Then row(recurrencecolumn) = String.Join(vbLf, ev.Recurrence)
+        row(hangoutlinkcolumn) = If(ev.HangoutLink, String.Empty)
+        If ev.Created.HasValue Then row(createdcolumn) = ev.Created.Value
+        If ev.Updated.HasValue Then row(updatedcolumn) = ev.Updated.Value
         gdata.FillColumns(row, ev, idx)
         FillReminders(row, ev, idx)
         gtask.FillTaskRow(row)
@@ -191,7 +191,7 @@ Public Module g
     ''' Groups the view by calendar, each calendar's events in start order.
     ''' </summary>
     Public Sub SortGroupings()
-        calview.Sort = tag41 & ", start"
+        calview.Sort = calendarindexcolumn & ", start"
     End Sub
 
     ''' <summary>

@@ -24,7 +24,7 @@ Public Module gview
     ''' </summary>
     Public Sub ApplyRowFilter()
         Dim parts As New List(Of String)
-        If g.tagSearchDefault = False Then parts.Add(g.tag41 & " IN (" & String.Join(", ", gdata.loadedcalendars.DefaultIfEmpty(g.calidx)) & ")")
+        If g.tagSearchDefault = False Then parts.Add(g.calendarindexcolumn & " IN (" & String.Join(", ", gdata.loadedcalendars.DefaultIfEmpty(g.calidx)) & ")")
         If Not showprivate Then parts.Add("visibility <> 'private'")
         If filtertext <> String.Empty Then parts.Add(filtertext)
         If Not hiddenshown Then parts.Add("LEFTOUT = False")

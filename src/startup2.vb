@@ -7,9 +7,9 @@ Public Class startup2
     Private Sub _Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' CBool turns a missing (Nothing) setting into False.
-        g.StartWithoutInvitesCheckbox = CBool(My.Settings.Item(g.tag35))
+        g.StartWithoutInvitesCheckbox = CBool(My.Settings.Item(g.tagsearchingsetting))
 
-        g.ClearAfterCompletionCheckbox = CBool(My.Settings.Item(g.tag38))
+        g.ClearAfterCompletionCheckbox = CBool(My.Settings.Item(g.clearaftercompletionsetting))
 
         Me.KeyPreview = True
 
@@ -55,13 +55,13 @@ Public Class startup2
 
             Me.TopMost = False
 
-            g.StartWithoutInvitesCheckbox = CBool(My.Settings.Item(g.tag35))
+            g.StartWithoutInvitesCheckbox = CBool(My.Settings.Item(g.tagsearchingsetting))
 
-            g.ClearAfterCompletionCheckbox = CBool(My.Settings.Item(g.tag38))
+            g.ClearAfterCompletionCheckbox = CBool(My.Settings.Item(g.clearaftercompletionsetting))
 
             CheckBox1.Checked = g.StartWithoutInvitesCheckbox
 
-            startNoinv = CBool(My.Settings.Item(g.tag52))
+            startNoinv = CBool(My.Settings.Item(g.calendarselected))
 
             HideUnselectedCheckBox.Checked = startNoinv
 
@@ -86,7 +86,7 @@ Public Class startup2
             g.calitem = g.GetGroupData
             g.tagCalendars = g.GettagData
 
-            g.calitem.Columns.Item(g.tag52).ColumnMapping = Data.MappingType.Hidden
+            g.calitem.Columns.Item(g.calendarselected).ColumnMapping = Data.MappingType.Hidden
 
             form1.DataGridView1.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
 
@@ -356,19 +356,19 @@ Public Class startup2
 
             If g.tagSearchDefault = False Then
 
-                g.calview.RowFilter = g.tagCalendars.Columns.Item(g.tag41).ColumnName & " = '" & g.calidx & "'"
+                g.calview.RowFilter = g.tagCalendars.Columns.Item(g.calendarindexcolumn).ColumnName & " = '" & g.calidx & "'"
 
             End If
 
             form1.DataGridView1.DataSource = g.calview
 
 
-            form1.DataGridView1.Columns(g.tag18).Visible = False
-            form1.DataGridView1.Columns(g.tag31).Visible = False
-            form1.DataGridView1.Columns(g.tag48).Visible = False
-            form1.DataGridView1.Columns(g.tag20).Visible = False
+            form1.DataGridView1.Columns(g.idcolumn).Visible = False
+            form1.DataGridView1.Columns(g.contentcolumn).Visible = False
+            form1.DataGridView1.Columns(g.calendarnamecolumn).Visible = False
+            form1.DataGridView1.Columns(g.sequencecolumn).Visible = False
 
-            form1.DataGridView1.Columns(g.tag41).Visible = False
+            form1.DataGridView1.Columns(g.calendarindexcolumn).Visible = False
 
             If g.tagSearchDefault = False Then
 
@@ -376,13 +376,13 @@ Public Class startup2
                 ' this window open instead of showing the grid.
                 Try
 
-                    form1.DataGridView1.Columns(g.tag43).Visible = False
-                    form1.DataGridView1.Columns(g.tag44).Visible = False
-                    form1.DataGridView1.Columns(g.tag45).Visible = False
-                    form1.DataGridView1.Columns(g.tag46).Visible = False
-                    form1.DataGridView1.Columns(g.tag40).Visible = False
-                    form1.DataGridView1.Columns(g.tag50).Visible = False
-                    form1.DataGridView1.Columns(g.tag53).Visible = False
+                    form1.DataGridView1.Columns(g.attendeescolumn).Visible = False
+                    form1.DataGridView1.Columns(g.notesstoredcolumn).Visible = False
+                    form1.DataGridView1.Columns(g.recurrencecolumn).Visible = False
+                    form1.DataGridView1.Columns(g.createdcolumn).Visible = False
+                    form1.DataGridView1.Columns(g.organizercolumn).Visible = False
+                    form1.DataGridView1.Columns(g.updatedcolumn).Visible = False
+                    form1.DataGridView1.Columns(g.hangoutlinkcolumn).Visible = False
 
                 Catch ex As Exception
 
@@ -429,12 +429,12 @@ Public Class startup2
         If CheckBox1.Checked Then
 
             g.StartWithoutInvitesCheckbox = True
-            My.Settings.Item(g.tag35) = True
+            My.Settings.Item(g.tagsearchingsetting) = True
 
         Else
 
             g.StartWithoutInvitesCheckbox = False
-            My.Settings.Item(g.tag35) = False
+            My.Settings.Item(g.tagsearchingsetting) = False
 
         End If
     End Sub
@@ -605,26 +605,26 @@ Public Class startup2
 
                     ' The filter keeps the rows of every calendar chosen, which binding the grid
                     ' noted; with indexes 0 and 3 it reads "<column> IN (0, 3)".
-                    g.calview.RowFilter = g.tagCalendars.Columns.Item(g.tag41).ColumnName & " IN (" & String.Join(", ", gdata.loadedcalendars) & ")"
+                    g.calview.RowFilter = g.tagCalendars.Columns.Item(g.calendarindexcolumn).ColumnName & " IN (" & String.Join(", ", gdata.loadedcalendars) & ")"
 
                 End If
 
-                form1.DataGridView1.Columns(g.tag18).Visible = False '"ID"
-                form1.DataGridView1.Columns(g.tag31).Visible = False '"Content"
-                form1.DataGridView1.Columns(g.tag48).Visible = False '"Calendar Name"
-                form1.DataGridView1.Columns(g.tag20).Visible = False '"Sequence"
+                form1.DataGridView1.Columns(g.idcolumn).Visible = False '"ID"
+                form1.DataGridView1.Columns(g.contentcolumn).Visible = False '"Content"
+                form1.DataGridView1.Columns(g.calendarnamecolumn).Visible = False '"Calendar Name"
+                form1.DataGridView1.Columns(g.sequencecolumn).Visible = False '"Sequence"
 
-                form1.DataGridView1.Columns(g.tag41).Visible = False
+                form1.DataGridView1.Columns(g.calendarindexcolumn).Visible = False
 
                 If g.tagSearchDefault = False Then
 
-                    form1.DataGridView1.Columns(g.tag45).Visible = False
-                    form1.DataGridView1.Columns(g.tag43).Visible = False
-                    form1.DataGridView1.Columns(g.tag44).Visible = False '"Notes Stored"
-                    form1.DataGridView1.Columns(g.tag46).Visible = False
-                    form1.DataGridView1.Columns(g.tag40).Visible = False
-                    form1.DataGridView1.Columns(g.tag50).Visible = False
-                    form1.DataGridView1.Columns(g.tag53).Visible = False
+                    form1.DataGridView1.Columns(g.recurrencecolumn).Visible = False
+                    form1.DataGridView1.Columns(g.attendeescolumn).Visible = False
+                    form1.DataGridView1.Columns(g.notesstoredcolumn).Visible = False '"Notes Stored"
+                    form1.DataGridView1.Columns(g.createdcolumn).Visible = False
+                    form1.DataGridView1.Columns(g.organizercolumn).Visible = False
+                    form1.DataGridView1.Columns(g.updatedcolumn).Visible = False
+                    form1.DataGridView1.Columns(g.hangoutlinkcolumn).Visible = False
 
                 End If
 
@@ -828,7 +828,7 @@ Public Class startup2
 
         End If
 
-        My.Settings.Item(g.tag52) = startNoinv
+        My.Settings.Item(g.calendarselected) = startNoinv
 
     End Sub
 

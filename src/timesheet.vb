@@ -26,7 +26,7 @@ Public Module timesheet
     Public Const CELLSTRAIGHTCONTRACTTALKED As String = "StraightContractTalked"
     Public Const CELLSTRAIGHTCONTRACTFULL As String = "StraightContractFull"
     ' The event's own values under the time sheet's names.
-    Public Const CELLID As String = g.tag18
+    Public Const CELLID As String = g.idcolumn
     Public Const CELLCUSTOMER As String = "Customer"
     Public Const CELLDATE As String = "Date"
     Public Const CELLCHARGE As String = "Charge"
@@ -66,7 +66,7 @@ Public Module timesheet
             table.Columns.Add(name, GetType(Boolean)).DefaultValue = False
         Next
         table.Columns.Add(CELLCHARGE, GetType(Decimal)).DefaultValue = 0D
-        table.Columns.Add(CELLCUSTOMER, GetType(String), "[" & g.tag48 & "]")
+        table.Columns.Add(CELLCUSTOMER, GetType(String), "[" & g.calendarnamecolumn & "]")
         table.Columns.Add(CELLDATE, GetType(Date), "start")
     End Sub
 

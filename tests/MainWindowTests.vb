@@ -238,7 +238,7 @@ Public Class MainWindowTests
             m.ReloadToolStripMenuItem.PerformClick()
             Assert.Equal(9, Shown().Length)
             Assert.Equal(start, Row("Dentist (moved)")("start"))
-            Assert.Equal("Empty", Row("Added later")(g.tag48))
+            Assert.Equal("Empty", Row("Added later")(g.calendarnamecolumn))
 
             AddHandler m.BackgroundWorker1.DoWork, Sub(s, e)
                 While Not m.BackgroundWorker1.CancellationPending : Threading.Thread.Sleep(10) : End While

@@ -23,7 +23,7 @@ Public Class ReminderTests
     End Sub
 
     Private Function Row(ByVal id As String) As DataRow
-        Return g.calitem.Select(g.tag18 & " = '" & id & "'")(0)
+        Return g.calitem.Select(g.idcolumn & " = '" & id & "'")(0)
     End Function
 
     Private Function Cells(ByVal id As String, ByVal ParamArray columns As String()) As String()
@@ -33,7 +33,7 @@ Public Class ReminderTests
     Private Sub Highlight(ByVal ParamArray ids As String())
         main.DataGridView1.ClearSelection()
         For Each r As DataGridViewRow In main.DataGridView1.Rows
-            If ids.Contains(CStr(r.Cells(g.tag18).Value)) Then r.Selected = True
+            If ids.Contains(CStr(r.Cells(g.idcolumn).Value)) Then r.Selected = True
         Next
     End Sub
 
@@ -46,10 +46,10 @@ Public Class ReminderTests
         Ui.Run(Sub()
                    Highlight("ev-dentist")
                    main.ApplyDefaultReminderToHighlightedToolStripMenuItem.PerformClick()
-                   Assert.Equal({"ev-dentist"}, Rows.Where(Function(r) r(reminders)).Select(Function(r) CStr(r(g.tag18))).ToArray())
+                   Assert.Equal({"ev-dentist"}, Rows.Where(Function(r) r(reminders)).Select(Function(r) CStr(r(g.idcolumn))).ToArray())
                    Assert.Equal("to be processed", Row("ev-dentist")(remindersunset))
                    Assert.Equal("useDefault", Row("ev-review")(remindersunset))
-                   Assert.True(main.DataGridView1.SelectedRows(0).Cells(g.tag18).Value = "ev-dentist")
+                   Assert.True(main.DataGridView1.SelectedRows(0).Cells(g.idcolumn).Value = "ev-dentist")
                    main.DeleteRemindersFromHighlightedToolStripMenuItem.PerformClick()
                    Assert.False(Row("ev-dentist")(reminders))
                    Assert.Equal("useDefault", Row("ev-dentist")(remindersunset))
@@ -81,7 +81,7 @@ Public Class ReminderTests
                    Row("ev-party")(remindersunset) = "to be processed"
                    main.RecalculateToolStripMenuItem.PerformClick()
                    For Each r As DataRow In Rows()
-                       Dim flagged As Boolean = {"ev-dentist", "ev-review"}.Contains(r(g.tag18))
+                       Dim flagged As Boolean = {"ev-dentist", "ev-review"}.Contains(r(g.idcolumn))
                        Assert.Equal(If(flagged, "to be processed", "useDefault"), r(remindersunset))
                    Next
                End Sub)
@@ -103,7 +103,7 @@ Public Class ReminderTests
     <Fact>
     Public Sub FillNotCheckedReminders_SetsTheFinalColourFromTheEventOrCalendarPalette()
         Ui.Run(Sub()
-                   g.calview.RowFilter = g.tag18 & " <> 'ev-party'"
+                   g.calview.RowFilter = g.idcolumn & " <> 'ev-party'"
                    Row("ev-standup")(overridecolour) = "9"
                    Row("ev-party")(overridecolour) = usecalendarcolour
                    Row("ev-party")(noremindersoverride) = True
@@ -185,7 +185,7 @@ Public Class ReminderTests
                    main.SelectedToolStripMenuItem.PerformClick()
                    Assert.Equal({"Dentist", "Quarterly review"}, titles.ToArray())
                    Assert.Contains("description", shown)
-                   Assert.DoesNotContain(g.tag18, shown)
+                   Assert.DoesNotContain(g.idcolumn, shown)
                    Assert.DoesNotContain(remindercolumn, shown)
                End Sub)
     End Sub

@@ -32,10 +32,10 @@ Public Class StartupTests
     Public Sub Load_ShowsExactlyTheChosenCalendarsEventsInsideTheRange_AndWritesTheirArchives()
         Ui.Run(Sub()
                    Dim main As Form1 = Ui.ConnectAndLoad("Alice", "Team Planning")
-                   Dim ids = main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(g.tag18).Value)).OrderBy(Function(s) s).ToArray()
+                   Dim ids = main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(g.idcolumn).Value)).OrderBy(Function(s) s).ToArray()
                    Assert.Equal({"ev-dentist", "ev-leave", "ev-party", "ev-review", "ev-standup", "tp-freeze", "tp-kickoff", "tp-planning"}, ids)
                    Assert.False(forms.startup2.Visible)
-                   Assert.False(main.DataGridView1.Columns(g.tag18).Visible)
+                   Assert.False(main.DataGridView1.Columns(g.idcolumn).Visible)
                    For Each title As String In {"Alice", "Team Planning"}
                        Dim archive As DataTable = g.DataImportListView(title)
                        Assert.Equal(If(title = "Alice", 5, 3), archive.Rows.Count)
@@ -51,7 +51,7 @@ Public Class StartupTests
                    forms.startup2.Button2.PerformClick()
                    Ui.WaitFor(Function() forms.Form1.Visible)
                    Assert.Equal(8, forms.Form1.DataGridView1.Rows.Count)
-                   Assert.False(forms.Form1.DataGridView1.Columns(g.tag43).Visible)
+                   Assert.False(forms.Form1.DataGridView1.Columns(g.attendeescolumn).Visible)
                End Sub)
     End Sub
 
@@ -69,7 +69,7 @@ Public Class StartupTests
                    forms.startup2.Button1.PerformClick()
                    Assert.True(forms.Form1.Visible)
                    Assert.Equal(3, forms.Form1.DataGridView1.Rows.Count)
-                   Assert.Equal("Team Planning", CStr(forms.Form1.DataGridView1.Rows(0).Cells(g.tag48).Value))
+                   Assert.Equal("Team Planning", CStr(forms.Form1.DataGridView1.Rows(0).Cells(g.calendarnamecolumn).Value))
                End Sub)
     End Sub
 
@@ -95,7 +95,7 @@ Public Class StartupTests
                    Ui.WaitFor(Function() options.IsDisposed, 60)
                    Assert.False(picker.BackgroundWorker2.IsBusy)
                    Assert.Equal({"Cancel button event retrieval?", "Operation cancelled by user."}, Ui.Messages.ToArray())
-                   Assert.Empty(g.calitem.Select(g.tag18 & " = 's1'"))
+                   Assert.Empty(g.calitem.Select(g.idcolumn & " = 's1'"))
                End Sub)
     End Sub
 
@@ -115,7 +115,7 @@ Public Class StartupTests
                    Assert.True(picker.CheckBox1.Checked)
                    Assert.True(picker.HideUnselectedCheckBox.Checked)
                    Assert.Equal({"Alice", "Team Planning"}, picker.ListBox1.Items.Cast(Of String).ToArray())
-                   Assert.True(CBool(gcaltoolkit.My.MySettings.Default(g.tag52)))
+                   Assert.True(CBool(gcaltoolkit.My.MySettings.Default(g.calendarselected)))
 
                    picker.RadioButton2.Checked = True
                    Assert.True(picker.RadioButton1.Checked)

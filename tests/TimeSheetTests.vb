@@ -15,7 +15,7 @@ Public Class TimeSheetTests
 
     ''' <summary>Sets the named flags of the event's row, as ticking them in the grid does.</summary>
     Private Shared Sub Flag(ByVal id As String, ByVal ParamArray names As String())
-        Dim row As DataRow = g.calitem.Select(g.tag18 & " = '" & id & "'")(0)
+        Dim row As DataRow = g.calitem.Select(g.idcolumn & " = '" & id & "'")(0)
         For Each name As String In names
             row(name) = True
         Next
@@ -32,7 +32,7 @@ Public Class TimeSheetTests
         For Each r As DataGridViewRow In grid.Rows
             Dim cell As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(timesheet.CELLCUSTOMER).Index, r.Index, False)
             Dim c As Color = bmp.GetPixel(cell.Right - 4, cell.Bottom - 4)
-            result(CStr(r.Cells(g.tag18).Value)) = Color.FromArgb(c.R, c.G, c.B)
+            result(CStr(r.Cells(g.idcolumn).Value)) = Color.FromArgb(c.R, c.G, c.B)
         Next
         Return result
     End Function
@@ -74,7 +74,7 @@ Public Class TimeSheetTests
     End Sub
 
     Private Shared Function Ids(ByVal main As Form1) As String()
-        Return main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(g.tag18).Value)).ToArray()
+        Return main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(g.idcolumn).Value)).ToArray()
     End Function
 
     <Fact>
@@ -89,7 +89,7 @@ Public Class TimeSheetTests
                    Flag("ev-dentist", timesheet.CELLCHECKED)
                    Flag("ev-review", timesheet.CELLCHECKED, timesheet.CELLONCONTRACT)
                    Flag("tp-freeze", timesheet.CELLUNCONFIRMED)
-                   g.calview.RowFilter = g.tag41 & " = 0"
+                   g.calview.RowFilter = g.calendarindexcolumn & " = 0"
                    Dim shown As String() = Ids(main)
                    grid.FirstDisplayedScrollingRowIndex = 5
                    grid.ClearSelection()

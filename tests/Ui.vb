@@ -77,8 +77,8 @@ Public Module Ui
         IO.File.WriteAllText(path, xml)
         Environment.SetEnvironmentVariable("GCAL_STORE", path)
         gcaltoolkit.g.AreWeGroup = True
-        gcaltoolkit.My.MySettings.Default.Item(gcaltoolkit.g.tag35) = False
-        gcaltoolkit.My.MySettings.Default.Item(gcaltoolkit.g.tag52) = False
+        gcaltoolkit.My.MySettings.Default.Item(gcaltoolkit.g.tagsearchingsetting) = False
+        gcaltoolkit.My.MySettings.Default.Item(gcaltoolkit.g.calendarselected) = False
     End Sub
 
     ''' <summary>Shows the Options window and presses Connect; waits for the picker.</summary>
