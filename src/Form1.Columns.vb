@@ -6,24 +6,24 @@ Imports Google.Apis.Calendar.v3.Data
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim lc As Boolean
-    Dim ll As List(Of Integer)
-    Dim lo As Boolean
+    Dim showreadstatus As Boolean
+    Dim savedselectedrows As List(Of Integer)
+    Dim edituse As Boolean
 
 
     ''' <summary>
-    ''' Toggles the showrsvp setting and column ch together. ld must already match the setting,
+    ''' Toggles the showrsvp setting and column ch together. showrsvp must already match the setting,
     ''' which UpdateColumnVisibility ensures.
     ''' </summary>
     Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
 
         Try
             ' The flag flips first and is saved at once. If the menu or column lookup below
-            ' throws, the caught exception still leaves the new value in ld and in the setting,
+            ' throws, the caught exception still leaves the new value in showrsvp and in the setting,
             ' even though the grid did not change.
-            ld = Not ld
-            My.Settings("showrsvp") = ld
-            If ld Then
+            showrsvp = Not showrsvp
+            My.Settings("showrsvp") = showrsvp
+            If showrsvp Then
                 MenuItem35.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("ch").Visible = True
             Else
@@ -44,9 +44,9 @@ Partial Public Class Form1
     Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
 
         Try
-            li = Not li
-            My.Settings("showrsvp_eventonly") = li
-            If li Then
+            showrsvpeventonly = Not showrsvpeventonly
+            My.Settings("showrsvp_eventonly") = showrsvpeventonly
+            If showrsvpeventonly Then
                 MenuItem38.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("cj").Visible = True
             Else
@@ -65,9 +65,9 @@ Partial Public Class Form1
     Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
 
         Try
-            lf = Not lf
-            My.Settings("showeventidinfull") = lf
-            If lf Then
+            showeventidinfull = Not showeventidinfull
+            My.Settings("showeventidinfull") = showeventidinfull
+            If showeventidinfull Then
                 MenuItem34.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("bk").Visible = True
             Else
@@ -86,9 +86,9 @@ Partial Public Class Form1
     Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
 
         Try
-            lh = Not lh
-            My.Settings("showcolor") = lh
-            If lh Then
+            showcolor = Not showcolor
+            My.Settings("showcolor") = showcolor
+            If showcolor Then
                 MenuItem36.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("ce").Visible = True
             Else
@@ -105,9 +105,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         Try
-            lg = Not lg
-            My.Settings("showcolor_eventonly") = lg
-            If lg Then
+            showcoloreventonly = Not showcoloreventonly
+            My.Settings("showcolor_eventonly") = showcoloreventonly
+            If showcoloreventonly Then
                 MenuItem37.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("cg").Visible = True
             Else
@@ -125,9 +125,9 @@ Partial Public Class Form1
     Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
 
         Try
-            le = Not le
-            My.Settings("showcalendarid") = le
-            If le Then
+            showcalendarid = Not showcalendarid
+            My.Settings("showcalendarid") = showcalendarid
+            If showcalendarid Then
                 MenuItem32.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("bl").Visible = True
             Else
@@ -190,9 +190,9 @@ Partial Public Class Form1
         My.Settings("showcolor") = True
         My.Settings("showrsvp_eventonly") = True
 
-        ' Reloads the flags from the settings just written, so kv through li match the checked
-        ' menus. The toggle handlers flip these flags, so a stale value would make the next click
-        ' do the opposite. For example, after this runs ld is True, and the next click on
+        ' Reloads the flags from the settings just written, so the fourteen flags match the
+        ' checked menus. The toggle handlers flip these flags, so a stale value would make the next click
+        ' do the opposite. For example, after this runs showrsvp is True, and the next click on
         ' MenuItem35 sets it to False and hides ch.
         UpdateColumnVisibility()
 
@@ -261,9 +261,9 @@ Partial Public Class Form1
     Private Sub MenuItem19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
 
         Try
-            kz = Not kz
-            My.Settings("showrecurrence") = kz
-            If kz Then
+            showrecurrence = Not showrecurrence
+            My.Settings("showrecurrence") = showrecurrence
+            If showrecurrence Then
                 MenuItem19.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("bn").Visible = True
             Else
@@ -282,9 +282,9 @@ Partial Public Class Form1
     Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
 
         Try
-            la = Not la
-            My.Settings("showlastmodified") = la
-            If la Then
+            showlastmodified = Not showlastmodified
+            My.Settings("showlastmodified") = showlastmodified
+            If showlastmodified Then
                 MenuItem6.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("bo").Visible = True
             Else
@@ -303,9 +303,9 @@ Partial Public Class Form1
     Private Sub MenuItem30_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
 
         Try
-            lb = Not lb
-            My.Settings("showorganizer") = lb
-            If lb Then
+            showorganizer = Not showorganizer
+            My.Settings("showorganizer") = showorganizer
+            If showorganizer Then
                 MenuItem30.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("ca").Visible = True
             Else
@@ -324,9 +324,9 @@ Partial Public Class Form1
     Private Sub MenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
 
         Try
-            kv = Not kv
-            My.Settings("showcreated") = kv
-            If kv Then
+            showcreated = Not showcreated
+            My.Settings("showcreated") = showcreated
+            If showcreated Then
                 MenuItem23.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("cm").Visible = True
             Else
@@ -345,9 +345,9 @@ Partial Public Class Form1
     Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
 
         Try
-            lc = Not lc
-            My.Settings("showreadstatus") = lc
-            If lc Then
+            showreadstatus = Not showreadstatus
+            My.Settings("showreadstatus") = showreadstatus
+            If showreadstatus Then
                 MenuItem15.CheckState = Windows.Forms.CheckState.Checked
                 DataGridView1.Columns("ci").Visible = True
             Else
@@ -366,10 +366,11 @@ Partial Public Class Form1
     ''' SelectedRows, so a selection of single cells saves nothing.
     ''' </summary>
     Public Sub SaveSelectedRows()
-        ' ll is declared without New, so it has to be assigned before the first save or restore.
-        ll.Clear()
+        ' savedselectedrows is declared without New, so it has to be assigned before the first
+        ' save or restore.
+        savedselectedrows.Clear()
         For Each r As Windows.Forms.DataGridViewRow In DataGridView1.SelectedRows
-            ll.Add(r.Index)
+            savedselectedrows.Add(r.Index)
         Next
     End Sub
 
@@ -377,7 +378,7 @@ Partial Public Class Form1
         ' Cleared first, so only the saved rows end up selected and nothing the user picked since
         ' stays selected.
         DataGridView1.ClearSelection()
-        For Each r As Integer In ll
+        For Each r As Integer In savedselectedrows
             ' An index at or past the current row count throws here, for example index 5 after the
             ' grid shrank to 3 rows.
             DataGridView1.Rows(r).Selected = True
@@ -392,20 +393,20 @@ Partial Public Class Form1
     ''' them to the grid, so this has to run first. Every name read here must be a defined setting.
     ''' </summary>
     Private Sub UpdateColumnVisibility()
-        kv = CBool(My.Settings("showcreated"))
-        kw = CBool(My.Settings("showeventiteratorid"))
-        kx = CBool(My.Settings("showeventidentifier"))
-        ky = CBool(My.Settings("shownotendtime"))
-        kz = CBool(My.Settings("showrecurrence"))
-        la = CBool(My.Settings("showlastmodified"))
-        lb = CBool(My.Settings("showorganizer"))
-        lc = CBool(My.Settings("showreadstatus"))
-        ld = CBool(My.Settings("showrsvp"))
-        le = CBool(My.Settings("showcalendarid"))
-        lf = CBool(My.Settings("showeventidinfull"))
-        lg = CBool(My.Settings("showcolor_eventonly"))
-        lh = CBool(My.Settings("showcolor"))
-        li = CBool(My.Settings("showrsvp_eventonly"))
+        showcreated = CBool(My.Settings("showcreated"))
+        showeventiteratorid = CBool(My.Settings("showeventiteratorid"))
+        showeventidentifier = CBool(My.Settings("showeventidentifier"))
+        shownotendtime = CBool(My.Settings("shownotendtime"))
+        showrecurrence = CBool(My.Settings("showrecurrence"))
+        showlastmodified = CBool(My.Settings("showlastmodified"))
+        showorganizer = CBool(My.Settings("showorganizer"))
+        showreadstatus = CBool(My.Settings("showreadstatus"))
+        showrsvp = CBool(My.Settings("showrsvp"))
+        showcalendarid = CBool(My.Settings("showcalendarid"))
+        showeventidinfull = CBool(My.Settings("showeventidinfull"))
+        showcoloreventonly = CBool(My.Settings("showcolor_eventonly"))
+        showcolor = CBool(My.Settings("showcolor"))
+        showrsvpeventonly = CBool(My.Settings("showrsvp_eventonly"))
 
     End Sub
 
@@ -424,24 +425,24 @@ Partial Public Class Form1
         ' edits cannot change these values.
         Me.DataGridView1.Columns("ca").ReadOnly = True
 
-        Me.DataGridView1.Columns("cb").Visible = kw
-        Me.DataGridView1.Columns("co").Visible = kx
-        Me.DataGridView1.Columns("cq").Visible = ky
-        Me.DataGridView1.Columns("bn").Visible = kz
-        Me.DataGridView1.Columns("cm").Visible = kv
-        Me.DataGridView1.Columns("bo").Visible = la
-        Me.DataGridView1.Columns("ca").Visible = lb
-        Me.DataGridView1.Columns("ci").Visible = lc
+        Me.DataGridView1.Columns("cb").Visible = showeventiteratorid
+        Me.DataGridView1.Columns("co").Visible = showeventidentifier
+        Me.DataGridView1.Columns("cq").Visible = shownotendtime
+        Me.DataGridView1.Columns("bn").Visible = showrecurrence
+        Me.DataGridView1.Columns("cm").Visible = showcreated
+        Me.DataGridView1.Columns("bo").Visible = showlastmodified
+        Me.DataGridView1.Columns("ca").Visible = showorganizer
+        Me.DataGridView1.Columns("ci").Visible = showreadstatus
         Me.DataGridView1.Columns("ci").ReadOnly = True
-        Me.DataGridView1.Columns("ch").Visible = ld
+        Me.DataGridView1.Columns("ch").Visible = showrsvp
         Me.DataGridView1.Columns("ch").ReadOnly = True
-        Me.DataGridView1.Columns("bl").Visible = le
-        Me.DataGridView1.Columns("cg").Visible = lg
-        Me.DataGridView1.Columns("ce").Visible = lh
+        Me.DataGridView1.Columns("bl").Visible = showcalendarid
+        Me.DataGridView1.Columns("cg").Visible = showcoloreventonly
+        Me.DataGridView1.Columns("ce").Visible = showcolor
         Me.DataGridView1.Columns("ce").ReadOnly = True
-        Me.DataGridView1.Columns("cj").Visible = li
+        Me.DataGridView1.Columns("cj").Visible = showrsvpeventonly
         Me.DataGridView1.Columns("cj").ReadOnly = True
-        Me.DataGridView1.Columns("bk").Visible = lf
+        Me.DataGridView1.Columns("bk").Visible = showeventidinfull
         Me.DataGridView1.Columns("bk").ReadOnly = True
 
         ' cj and bk get their sort mode after their visibility is set. Both stay sortable whether
@@ -489,14 +490,14 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub UpdateCheckMenus()
 
-        ' ku drives both the tooltips and the MenuItem14 check, so the two always switch together.
-        If ku Then
+        ' showtooltips drives both the tooltips and the MenuItem14 check, so the two always switch together.
+        If showtooltips Then
             ToolTip1.Active = True
         Else
             ToolTip1.Active = False
         End If
 
-        If ku Then
+        If showtooltips Then
             MenuItem14.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem14.CheckState = Windows.Forms.CheckState.Unchecked
@@ -508,7 +509,7 @@ Partial Public Class Form1
             MenuItem39.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lm Then
+        If keepduration Then
             MenuItem33.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem33.CheckState = Windows.Forms.CheckState.Unchecked
@@ -520,98 +521,98 @@ Partial Public Class Form1
             MenuItem28.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If kw Then
+        If showeventiteratorid Then
             MenuItem24.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem24.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If kx Then
+        If showeventidentifier Then
             MenuItem25.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem25.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If ky Then
+        If shownotendtime Then
             MenuItem26.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem26.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If le Then
+        If showcalendarid Then
             MenuItem32.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem32.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If ld Then
+        If showrsvp Then
             MenuItem35.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem35.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lg Then
+        If showcoloreventonly Then
             MenuItem37.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem37.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lh Then
+        If showcolor Then
             MenuItem36.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem36.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If li Then
+        If showrsvpeventonly Then
             MenuItem38.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem38.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lf Then
+        If showeventidinfull Then
             MenuItem34.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem34.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If kz Then
+        If showrecurrence Then
             MenuItem19.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem19.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If kv Then
+        If showcreated Then
             MenuItem23.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem23.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If la Then
+        If showlastmodified Then
             MenuItem6.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem6.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lb Then
+        If showorganizer Then
             MenuItem30.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem30.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lc Then
+        If showreadstatus Then
             MenuItem15.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem15.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        ' lj and lk are only read here, as the sources of the MenuItem29 and MenuItem40 checks.
-        If lj Then
+        ' hideinsync and shiftdatestonow are only read here, as the sources of the MenuItem29 and MenuItem40 checks.
+        If hideinsync Then
             MenuItem29.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem29.CheckState = Windows.Forms.CheckState.Unchecked
         End If
 
-        If lk Then
+        If shiftdatestonow Then
             MenuItem40.CheckState = Windows.Forms.CheckState.Checked
         Else
             MenuItem40.CheckState = Windows.Forms.CheckState.Unchecked
@@ -629,9 +630,9 @@ Partial Public Class Form1
             Call ShiftDeleteSelectedRows()
 
         ElseIf e.Control AndAlso e.KeyCode = Keys.P Then
-            ' Ctrl+P picks its direction from lo alone, so lo has to say whether edit use is on
+            ' Ctrl+P picks its direction from edituse alone, so edituse has to say whether edit use is on
             ' when the key arrives.
-            If lo Then
+            If edituse Then
                 Call DisableEditUse()
             Else
                 Call EnableEditUse()

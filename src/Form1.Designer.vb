@@ -1194,7 +1194,7 @@ Partial Public Class Form1
         Me.agendadata = Me.dgv_Output
         Me.ToolTip1 = Me.Tt_info
         Me.BackgroundWorker1 = Me.bgw_creater
-        Me.ll = New List(Of Integer)
+        Me.savedselectedrows = New List(Of Integer)
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportAsCSVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WriteCSVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()

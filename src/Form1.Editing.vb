@@ -3,9 +3,9 @@ Imports System.Text.RegularExpressions
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim ku, kv, kw, kx, ky, kz, la, lb As Boolean
-    Dim ld, le, lf, lg, lh, li, lk, lm As Boolean
-    Dim lq As Boolean
+    Dim showtooltips, showcreated, showeventiteratorid, showeventidentifier, shownotendtime, showrecurrence, showlastmodified, showorganizer As Boolean
+    Dim showrsvp, showcalendarid, showeventidinfull, showcoloreventonly, showcolor, showrsvpeventonly, shiftdatestonow, keepduration As Boolean
+    Dim resettingtext As Boolean
     ''' <summary>
     ''' Recomputes every status-bar total from gdata.dt on each call. Rows with "deleted" set count
     ''' only toward gdata.extrarow and are left out of every other total. For example, 10 rows with
@@ -148,44 +148,44 @@ Partial Public Class Form1
 
         Dim cardinalities As New List(Of String)
 
-        If ld Then
+        If showrsvp Then
             cardinalities.Add("id")
         End If
         cardinalities.Add("description")
-        If kz Then
+        If showrecurrence Then
             cardinalities.Add("location")
         End If
-        If ky Then
+        If shownotendtime Then
             cardinalities.Add("details")
         End If
-        If kw Then
+        If showeventiteratorid Then
             cardinalities.Add("accept change")
         End If
-        If kv Then
+        If showcreated Then
             cardinalities.Add("Organizer is self")
         End If
-        If kx Then
+        If showeventidentifier Then
             cardinalities.Add("Private Copy")
         End If
-        If lg Then
+        If showcoloreventonly Then
             cardinalities.Add("colorId")
         End If
-        If le Then
+        If showcalendarid Then
             cardinalities.Add("hangoutLink")
         End If
-        If lh Then
+        If showcolor Then
             cardinalities.Add("createGmailMeetURL")
         End If
-        If la Then
+        If showlastmodified Then
             cardinalities.Add("Use Defaults")
         End If
-        If lf Then
+        If showeventidinfull Then
             cardinalities.Add("reminders")
         End If
-        If li Then
+        If showrsvpeventonly Then
             cardinalities.Add("attendees")
         End If
-        If lb Then
+        If showorganizer Then
             cardinalities.Add("recurrence")
         End If
 
@@ -269,9 +269,9 @@ Partial Public Class Form1
         Try
             ' Flips the setting, saves it to My.Settings and mirrors it in the menu check
             ' state.
-            lk = Not lk
-            My.Settings("shiftDatesToNowToolStripMenuItem") = lk
-            If lk = True Then
+            shiftdatestonow = Not shiftdatestonow
+            My.Settings("shiftDatesToNowToolStripMenuItem") = shiftdatestonow
+            If shiftdatestonow = True Then
                 ShiftDatesToNowToolStripMenuItem.CheckState = CheckState.Checked
             Else
                 ShiftDatesToNowToolStripMenuItem.CheckState = CheckState.Unchecked
@@ -316,18 +316,18 @@ Partial Public Class Form1
 
                 result = MsgBox(message, style, title)
                 If result = MsgBoxResult.Yes Then
-                    lm = Not lm
-                    My.Settings("keepDuration") = lm
-                    If lm = True Then
+                    keepduration = Not keepduration
+                    My.Settings("keepDuration") = keepduration
+                    If keepduration = True Then
                         KeepDurationToolStripMenuItem.CheckState = CheckState.Checked
                     Else
                         KeepDurationToolStripMenuItem.CheckState = CheckState.Unchecked
                     End If
                 End If
             Else
-                lm = Not lm
-                My.Settings("keepDuration") = lm
-                If lm = True Then
+                keepduration = Not keepduration
+                My.Settings("keepDuration") = keepduration
+                If keepduration = True Then
                     KeepDurationToolStripMenuItem.CheckState = CheckState.Checked
                 Else
                     KeepDurationToolStripMenuItem.CheckState = CheckState.Unchecked
@@ -353,7 +353,7 @@ Partial Public Class Form1
         gdata.forfonttype = dgv.FirstDisplayedScrollingRowIndex
         SaveSelectedRows()
 
-        lq = True
+        resettingtext = True
 
         Dim cshow As Boolean
         Dim dgr As New List(Of DataRowView)
@@ -408,7 +408,7 @@ Partial Public Class Form1
 
         updatetotals()
 
-        lq = False
+        resettingtext = False
     End Sub
 
 
@@ -522,16 +522,16 @@ Partial Public Class Form1
     Private Sub ShowToolTipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowToolTipsToolStripMenuItem.Click
 
         Try
-            ku = Not ku
-            My.Settings("showToolTips") = ku
+            showtooltips = Not showtooltips
+            My.Settings("showToolTips") = showtooltips
 
-            If ku = True Then
+            If showtooltips = True Then
                 ToolTip1.Active = True
             Else
                 ToolTip1.Active = False
             End If
 
-            If ku = True Then
+            If showtooltips = True Then
                 ShowToolTipsToolStripMenuItem.CheckState = CheckState.Checked
             Else
                 ShowToolTipsToolStripMenuItem.CheckState = CheckState.Unchecked

@@ -5,7 +5,7 @@ Partial Public Class Form1
     ''' This flag is flipped on each click of the hide-in-sync item and written to the HideInSync
     ''' setting.
     ''' </summary>
-    Private lj As Boolean
+    Private hideinsync As Boolean
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 选择ToolStripMenuItem.Click
         Try
@@ -59,9 +59,9 @@ Partial Public Class Form1
         Try
             ' Only the stored setting and the check mark change here. The grid is not refreshed
             ' and totals are not recounted.
-            lj = Not lj
-            My.Settings("HideInSync") = lj
-            If lj Then 隐藏ToolStripMenuItem1.CheckState = CheckState.Checked Else 隐藏ToolStripMenuItem1.CheckState = CheckState.Unchecked
+            hideinsync = Not hideinsync
+            My.Settings("HideInSync") = hideinsync
+            If hideinsync Then 隐藏ToolStripMenuItem1.CheckState = CheckState.Checked Else 隐藏ToolStripMenuItem1.CheckState = CheckState.Unchecked
         Catch ex As Exception
 
         End Try

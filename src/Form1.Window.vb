@@ -7,13 +7,13 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DataGridView1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.DataSourceChanged
         If DataGridView1.DataSource Is Nothing OrElse Not DataGridView1.Columns.Contains("ch") Then Return
-        ku = CBool(My.Settings("showToolTips"))
-        lk = CBool(My.Settings("shiftDatesToNowToolStripMenuItem"))
-        lm = CBool(My.Settings("keepDuration"))
+        showtooltips = CBool(My.Settings("showToolTips"))
+        shiftdatestonow = CBool(My.Settings("shiftDatesToNowToolStripMenuItem"))
+        keepduration = CBool(My.Settings("keepDuration"))
         gdata.timeish = CBool(My.Settings("combineTimesAndDates"))
-        lj = CBool(My.Settings("HideInSync"))
+        hideinsync = CBool(My.Settings("HideInSync"))
         gview.showprivate = CBool(My.Settings("ShowPrivate"))
-        lo = Not DataGridView1.ReadOnly
+        edituse = Not DataGridView1.ReadOnly
         ' Under Mono a cell being edited writes its old text back over the row whenever the rows
         ' are committed, so a cell is edited from a keystroke or F2 rather than on entering it.
         DataGridView1.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
@@ -152,7 +152,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub EnableEditUse()
         DataGridView1.ReadOnly = False
-        lo = True
+        edituse = True
     End Sub
 
     ''' <summary>
@@ -161,7 +161,7 @@ Partial Public Class Form1
     Private Sub DisableEditUse()
         DataGridView1.EndEdit()
         DataGridView1.ReadOnly = True
-        lo = False
+        edituse = False
     End Sub
 
     Private Sub ApplyColourToVisibleToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyColourToVisibleToolStripMenuItem.Click
@@ -173,10 +173,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuItem24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
         Try
-            kw = Not kw
-            My.Settings("showeventiteratorid") = kw
-            If kw Then MenuItem24.CheckState = Windows.Forms.CheckState.Checked Else MenuItem24.CheckState = Windows.Forms.CheckState.Unchecked
-            DataGridView1.Columns("cb").Visible = kw
+            showeventiteratorid = Not showeventiteratorid
+            My.Settings("showeventiteratorid") = showeventiteratorid
+            If showeventiteratorid Then MenuItem24.CheckState = Windows.Forms.CheckState.Checked Else MenuItem24.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("cb").Visible = showeventiteratorid
         Catch ex As Exception
         End Try
     End Sub
@@ -186,10 +186,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Try
-            kx = Not kx
-            My.Settings("showeventidentifier") = kx
-            If kx Then MenuItem25.CheckState = Windows.Forms.CheckState.Checked Else MenuItem25.CheckState = Windows.Forms.CheckState.Unchecked
-            DataGridView1.Columns("co").Visible = kx
+            showeventidentifier = Not showeventidentifier
+            My.Settings("showeventidentifier") = showeventidentifier
+            If showeventidentifier Then MenuItem25.CheckState = Windows.Forms.CheckState.Checked Else MenuItem25.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("co").Visible = showeventidentifier
         Catch ex As Exception
         End Try
     End Sub
@@ -199,10 +199,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuItem26_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
         Try
-            ky = Not ky
-            My.Settings("shownotendtime") = ky
-            If ky Then MenuItem26.CheckState = Windows.Forms.CheckState.Checked Else MenuItem26.CheckState = Windows.Forms.CheckState.Unchecked
-            DataGridView1.Columns("cq").Visible = ky
+            shownotendtime = Not shownotendtime
+            My.Settings("shownotendtime") = shownotendtime
+            If shownotendtime Then MenuItem26.CheckState = Windows.Forms.CheckState.Checked Else MenuItem26.CheckState = Windows.Forms.CheckState.Unchecked
+            DataGridView1.Columns("cq").Visible = shownotendtime
         Catch ex As Exception
         End Try
     End Sub
