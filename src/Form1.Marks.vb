@@ -7,13 +7,13 @@ Partial Public Class Form1
     ''' </summary>
     Private hideinsync As Boolean
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 选择ToolStripMenuItem.Click
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 选择ToolStripMenuItem.Click
         Try
             ' When gview.askshowprivate is set, the toggle needs a Yes answer. DefaultButton2
             ' makes No the default, so pressing Enter cancels and nothing changes.
             If gview.askshowprivate Then
                 If (MsgBox("MsgHideStuff", _
-                           CType(vbYesNo + MsgBoxStyle.DefaultButton2, Microsoft.VisualBasic.MsgBoxStyle), "Show/Hide request") = MsgBoxResult.Yes) Then
+                           MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Show/Hide request") = MsgBoxResult.Yes) Then
                     gview.showprivate = Not gview.showprivate
                     If gview.showprivate Then 选择ToolStripMenuItem.CheckState = CheckState.Checked Else 选择ToolStripMenuItem.CheckState = CheckState.Unchecked
                     ' The setting is stored before the rows are settled, and updatetotals runs
@@ -31,31 +31,31 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub SetCalendarShareSettingsToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SetCalendarShareSettingsToolStripMenuItem.Click
+    Private Sub SetCalendarShareSettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetCalendarShareSettingsToolStripMenuItem.Click
         gview.SetCalendarShareSettings()
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem.Click
+    Private Sub IndividualSharingToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IndividualSharingToolStripMenuItem.Click
         IndividualSharing.ShowDialog()
     End Sub
 
-    Private Sub ShowToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ShowToolStripMenuItem1.Click
+    Private Sub ShowToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ShowToolStripMenuItem1.Click
         gview.ShowHidden()
     End Sub
 
-    Private Sub HideToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles HideToolStripMenuItem.Click
+    Private Sub HideToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HideToolStripMenuItem.Click
         gview.HideHidden()
     End Sub
 
-    Private Sub ExitToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles ExitToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
         Close()
     End Sub
 
-    Private Sub CalendarPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles CalendarPickerToolStripMenuItem.Click
+    Private Sub CalendarPickerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CalendarPickerToolStripMenuItem.Click
         gview.ShowCalendarPicker()
     End Sub
 
-    Private Sub 隐藏ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem1.Click
+    Private Sub 隐藏ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 隐藏ToolStripMenuItem1.Click
         Try
             ' Only the stored setting and the check mark change here. The grid is not refreshed
             ' and totals are not recounted.
@@ -70,7 +70,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Every eligible row in the grid that is not marked yet is marked, not only the selected ones.
     ''' </summary>
-    Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 标记为不在同步ToolStripMenuItem1.Click
+    Private Sub 标记为不在同步ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -117,7 +117,7 @@ Partial Public Class Form1
     ''' This works on the selected rows only. A marked row is cleared; an unmarked one is left as it
     ''' is.
     ''' </summary>
-    Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消标记为不在同步ToolStripMenuItem1.Click
+    Private Sub 撤消标记为不在同步ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 撤消标记为不在同步ToolStripMenuItem1.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -154,7 +154,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Every eligible row in the grid that is not hidden yet is hidden, not only the selected ones.
     ''' </summary>
-    Private Sub 隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 隐藏ToolStripMenuItem.Click
+    Private Sub 隐藏ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -194,7 +194,7 @@ Partial Public Class Form1
     ''' This works on the selected rows only. A hidden row is shown again; an unhidden one is left as
     ''' it is.
     ''' </summary>
-    Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消隐藏ToolStripMenuItem.Click
+    Private Sub 撤消隐藏ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 撤消隐藏ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -231,7 +231,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This works on the selected rows only. TITLE stays writable just for the length of the loop.
     ''' </summary>
-    Private Sub 永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除这些事件ToolStripMenuItem.Click
+    Private Sub 永久删除这些事件ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -278,7 +278,7 @@ Partial Public Class Form1
     ''' This runs over every grid row: each title is put back from INITITL, so the row's deleted mark
     ''' is cleared.
     ''' </summary>
-    Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除这些事件ToolStripMenuItem.Click
+    Private Sub 撤消永久删除这些事件ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 撤消永久删除这些事件ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -322,7 +322,7 @@ Partial Public Class Form1
     ''' Every eligible grid row gets the fixed title, so every one whose original title differs is
     ''' marked deleted.
     ''' </summary>
-    Private Sub 永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 永久删除ToolStripMenuItem.Click
+    Private Sub 永久删除ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -366,7 +366,7 @@ Partial Public Class Form1
     ''' This works on the selected rows only: each title is put back from INITITL, so the row's
     ''' deleted mark is cleared.
     ''' </summary>
-    Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles 撤消永久删除ToolStripMenuItem.Click
+    Private Sub 撤消永久删除ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 撤消永久删除ToolStripMenuItem.Click
 
         ' Remember the scroll position and the selection
         gview.firstdisplayedrow = agendadata.FirstDisplayedScrollingRowIndex : SaveSelectedRows()
@@ -406,19 +406,19 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem2_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem2.Click
+    Private Sub IndividualSharingToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IndividualSharingToolStripMenuItem2.Click
         IndividualSharing.ShowDialog()
     End Sub
 
-    Private Sub SpecialSharingToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles SpecialSharingToolStripMenuItem.Click
+    Private Sub SpecialSharingToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SpecialSharingToolStripMenuItem.Click
         SpecialSharing.ShowDialog()
     End Sub
 
-    Private Sub IndividualSharingToolStripMenuItem1_Click(ByVal e As Object, ByVal o As EventArgs) Handles IndividualSharingToolStripMenuItem1.Click
+    Private Sub IndividualSharingToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IndividualSharingToolStripMenuItem1.Click
         IndividualSharing.ShowDialog()
     End Sub
 
-    Private Sub EventPickerToolStripMenuItem_Click(ByVal e As Object, ByVal o As EventArgs) Handles EventPickerToolStripMenuItem.Click
+    Private Sub EventPickerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EventPickerToolStripMenuItem.Click
         EventPicker.ShowDialog()
     End Sub
 

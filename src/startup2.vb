@@ -129,8 +129,8 @@ Public Class startup2
 
                 End If
 
-                ' Selecting the first entry means view4hide finds a selection without the user
-                ' picking one.
+                ' Selecting the first entry means LoadSelectedCalendars finds a selection without the
+                ' user picking one.
                 If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
 
                 ListBox1.SelectionMode = SelectionMode.MultiSimple
@@ -146,8 +146,8 @@ Public Class startup2
                 ListBox1.SelectionMode = SelectionMode.One
                 Label1.Text = "Select Calendar:"
 
-                ' Archives live under the file-safe primary calendar id. view4hide builds the same
-                ' folder with a ".xml" file per calendar.
+                ' Archives live under the file-safe primary calendar id. LoadSelectedCalendars builds
+                ' the same folder with a ".xml" file per calendar.
                 Dim safecalname As String = g.MakeSafeFileName(g.calTasks.Calendars.Get("@Primary").Fetch.Id)
                 Dim safecalendarShortTitle As String = g.MakeSafeFileName(g.groupCalendarNames.Item(g.calidx).Title)
 
@@ -181,16 +181,14 @@ Public Class startup2
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        view4hide()
+        LoadSelectedCalendars()
 
     End Sub
 
-    Private Sub view4hide()
+    Private Sub LoadSelectedCalendars()
 
         ' IsAvailable only reports that some network connection exists.
-        Dim thisconnection As Boolean = My.Computer.Network.IsAvailable
-
-        If thisconnection Then
+        If My.Computer.Network.IsAvailable Then
 
             If ListBox1.SelectedItems.Count > 0 Then
 
@@ -349,8 +347,6 @@ Public Class startup2
                 Exit Sub
 
             End If
-
-            g.calview = New DataView
 
             g.calview = g.calitem.DefaultView
 
@@ -588,8 +584,6 @@ Public Class startup2
                 RadioButton2.Enabled = True
 
             Else
-
-                g.calview = New DataView
 
                 g.calview = g.calitem.DefaultView
 
@@ -836,9 +830,9 @@ Public Class startup2
     ''' KeyPreview, set in _Load, lets Enter reach this handler from any focused control. Enter
     ''' clicks Button2, so it starts the load only while that button is enabled.
     ''' </summary>
-    Private Sub KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub startup2_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
 
-        If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Enter) Then
+        If e.KeyCode = Keys.Enter Then
 
             Button2.PerformClick()
 
