@@ -51,8 +51,8 @@ Partial Public Class Form1
         ToolStripStatusLabel6.Text = ((gdata.dt.Rows.Count - gdata.extrarow).ToString) + " Events on-screen"
         ' The updated figure adds dirty unselected rows to selected rows. For example, 3 selected
         ' and 2 dirty unselected rows show "3 hidden (5 updated)".
-        ToolStripStatusLabel4.Text = ((recdeleted).ToString).ToString + " hidden (" + ((datavariance + recdeleted).ToString) + " updated)"
-        ToolStripStatusLabel9.Text = ((eventsdeleteanyway.ToString) - organizerhidden - guestshidden) & " marked-for-deletion "
+        ToolStripStatusLabel4.Text = ((recdeleted).ToString) + " hidden (" + ((datavariance + recdeleted).ToString) + " updated)"
+        ToolStripStatusLabel9.Text = (eventsdeleteanyway - organizerhidden - guestshidden) & " marked-for-deletion "
         ' For example, 7 "datachanged" rows, 2 dirty unselected rows, 1 organizer change and 1
         ' guests change show "3 events changed".
         ToolStripStatusLabel8.Text = ((pushup - datavariance - organizerchanged - guestschanged).ToString + " events changed")
@@ -89,10 +89,9 @@ Partial Public Class Form1
     ''' no iterations and returns False, and Nothing throws.
     ''' </summary>
     Public Function ArrayContainsLoop(ByVal values As String(), ByVal target As String) As Boolean
-        Dim result As Boolean = True
         For i As Integer = LBound(values) To UBound(values)
             If values(i) = target Then
-                Return result
+                Return True
             End If
         Next
         Return False
@@ -143,8 +142,6 @@ Partial Public Class Form1
         Dim saveDialog As New SaveFileDialog
         Dim wh1 As StringBuilder
         Dim wholething As New StringBuilder
-
-        Dim a1s As String = """"
 
         Dim cardinalities As New List(Of String)
 
@@ -212,7 +209,7 @@ Partial Public Class Form1
                     If cardinalities.Contains(tempstring) Then
                         ' Double quotes inside a value become single quotes so the surrounding
                         ' quoting stays balanced. For example, Team "A" is written as "Team 'A'".
-                        wh1.Append("""" + Replace(dgv.Rows(ii).Cells(i).Value.ToString, a1s, "'", 1) + """,")
+                        wh1.Append("""" + Replace(dgv.Rows(ii).Cells(i).Value.ToString, """", "'", 1) + """,")
                     End If
                 Next
 
@@ -355,7 +352,6 @@ Partial Public Class Form1
 
         resettingtext = True
 
-        Dim cshow As Boolean
         Dim dgr As New List(Of DataRowView)
 
         ' The bound rows are collected first because edits can re-sort or re-filter the view while
@@ -365,7 +361,6 @@ Partial Public Class Form1
         Next
 
         For Each row As DataRowView In dgr
-            cshow = False
             ' Selected and dirty rows keep their current text.
             If row("rowdirty") = False And row("selected") = False Then
 

@@ -139,16 +139,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DGVstudentstasks_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DGVstudentstasks.CellFormatting
 
-        ' get rowindex and column index
-
-        Dim dgvrowindex = e.RowIndex
-        Dim dgvcolumnindex = e.ColumnIndex
-
-        Dim dgvr As New DataGridViewRow
-        Dim dgvc As New DataGridViewColumn
-
-        dgvr = DGVstudentstasks.Rows(dgvrowindex)
-        dgvc = DGVstudentstasks.Columns(dgvcolumnindex)
+        Dim dgvr As DataGridViewRow = DGVstudentstasks.Rows(e.RowIndex)
+        Dim dgvc As DataGridViewColumn = DGVstudentstasks.Columns(e.ColumnIndex)
 
         ' this is the deleted column test
 

@@ -14,10 +14,9 @@ Partial Public Class Form1
         ' Header cells have row index -1, so only data cells of the customer column are painted
         ' here.
         If TimeSheet_DataGridView.Columns(CELLCUSTOMER).Index = e.ColumnIndex AndAlso e.RowIndex >= 0 Then
-            Dim imageRect As Rectangle = e.CellBounds
             ' Inset by one pixel on each side so the coloured fill leaves the redrawn grid lines
             ' visible.
-            Dim graphicsRectangle As New Rectangle(CInt(imageRect.X + 1), CInt(e.CellBounds.Y + 1), CInt(e.CellBounds.Width - 2), CInt(e.CellBounds.Height - 2))
+            Dim graphicsRectangle As New Rectangle(e.CellBounds.X + 1, e.CellBounds.Y + 1, e.CellBounds.Width - 2, e.CellBounds.Height - 2)
             Dim backcolorBrush As SolidBrush = New SolidBrush(e.CellStyle.BackColor)
             Dim gridBrush As SolidBrush = New SolidBrush(TimeSheet_DataGridView.GridColor)
 
@@ -63,19 +62,19 @@ Partial Public Class Form1
             If TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                 If TimeSheet_DataGridView.Item(unconfirmedcolumn, CurrentRow).Value = True Then
                     e.Graphics.FillRectangle(Brushes.Red, graphicsRectangle)
-                    e.Graphics.DrawString(CELLUNCONFIRMED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLUNCONFIRMED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(checkedcolumn, CurrentRow).Value = True Then
                     e.Graphics.FillRectangle(Brushes.Red, graphicsRectangle)
-                    e.Graphics.DrawString(CELLCHECKED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLCHECKED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 End If
             Else
                 If TimeSheet_DataGridView.Item(checkedcolumn, CurrentRow).Value <> False Then
 
                     e.Graphics.FillRectangle(Brushes.Green, graphicsRectangle)
                     If TimeSheet_DataGridView.Item(invoicedcolumn, CurrentRow).Value = True Then
-                        e.Graphics.DrawString(CELLINVOICED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLINVOICED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     Else
-                        e.Graphics.DrawString(CELLONCONTRACT, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLONCONTRACT, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     End If
                 End If
             End If
@@ -86,41 +85,41 @@ Partial Public Class Form1
                 If TimeSheet_DataGridView.Item(checkedcolumn, CurrentRow).Value = False Then
                     If TimeSheet_DataGridView.Item(isoncontractstartedcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLISONCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLISONCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(plannedbutnotconfirmedcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLUNCONFIRMED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLUNCONFIRMED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(isoncontractstarted2column, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLISONCONTRACTSTARTED2, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLISONCONTRACTSTARTED2, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(straightcontractfullcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTFULL, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTFULL, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(isoncontracttalkedcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLISONCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLISONCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(straightcontractstartedcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     ElseIf TimeSheet_DataGridView.Item(straightcontracttalkedcolumn, CurrentRow).Value = True And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                         e.Graphics.FillRectangle(Brushes.Yellow, graphicsRectangle)
-                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                        e.Graphics.DrawString(CELLSTRAIGHTCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                     End If
                 End If
             ElseIf TimeSheet_DataGridView.Item(checkedcolumn, CurrentRow).Value = False And TimeSheet_DataGridView.Item(onlinecolumn, CurrentRow).Value = False Then
                 e.Graphics.FillRectangle(Brushes.Green, graphicsRectangle)
                 If TimeSheet_DataGridView.Item(doneandverifiedcolumn, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLDONEANDVERIFIED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLDONEANDVERIFIED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(isoncontractstarted2column, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLISONCONTRACTSTARTED2, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLISONCONTRACTSTARTED2, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(straightcontractfullcolumn, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTFULL, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTFULL, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(isoncontracttalkedcolumn, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLISONCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLISONCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(straightcontractstartedcolumn, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTSTARTED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 ElseIf TimeSheet_DataGridView.Item(straightcontracttalkedcolumn, CurrentRow).Value = True Then
-                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, CInt(e.CellBounds.X + 2), CInt(e.CellBounds.Y + 2), StringFormat.GenericDefault)
+                    e.Graphics.DrawString(CELLSTRAIGHTCONTRACTTALKED, e.CellStyle.Font, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2, StringFormat.GenericDefault)
                 End If
             End If
 

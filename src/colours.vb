@@ -3,10 +3,8 @@ Public Class colours
 
     Private Sub colours_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ComboBox1.Items.Clear()
-        Dim _network As Boolean
         'dirty hack: there's no "disconnected" mode
-        _network = My.Computer.Network.IsAvailable
-        If _network = True Then
+        If My.Computer.Network.IsAvailable Then
             Try
                 Dim _cal As Dictionary(Of String, Google.Apis.Calendar.v3.Data.ColorDefinition) = g.colors.Event
                 For Each item As KeyValuePair(Of String, Google.Apis.Calendar.v3.Data.ColorDefinition) In _cal
@@ -77,9 +75,7 @@ Public Class colours
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         visscrolly = Form1.DataGridView1.FirstDisplayedScrollingRowIndex
         Form1.SaveSelectedRows()
-        ' The index is held as a string here, so newcolor + 1 relies on the string being converted
-        ' back to a number: "2" + 1 gives 3.
-        Dim newcolor As String = ComboBox1.SelectedIndex
+        Dim newcolor = ComboBox1.SelectedIndex
         If newcolor < 0 Then Exit Sub
         Dim _highlightlist As New List(Of DataRowView)
         For Each row As DataGridViewRow In Form1.DataGridView1.Rows
