@@ -18,7 +18,8 @@ Public Module gdata
 
     Public extrarow As Integer
     Public timeish As Boolean
-    Public forfonttype As Integer
+    ' The grid's first shown row, kept while the text is edited.
+    Public firstdisplayedrow As Integer
     ' The calendar indexes loaded when the grid was last bound.
     Public loadedcalendars As New List(Of Integer)
 
@@ -30,12 +31,6 @@ Public Module gdata
     Public ReadOnly Property dt() As DataTable
         Get
             Return g.calitem
-        End Get
-    End Property
-
-    Public ReadOnly Property frmAdvancedFindReplace() As searchreplace
-        Get
-            Return My.Forms.searchreplace
         End Get
     End Property
 
