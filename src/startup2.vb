@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class startup2
 
-    Dim startNoinv As Boolean
+    Dim listonlyselected As Boolean
 
     Private Sub _Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -61,9 +61,9 @@ Public Class startup2
 
             CheckBox1.Checked = g.StartWithoutInvitesCheckbox
 
-            startNoinv = CBool(My.Settings.Item(g.calendarselected))
+            listonlyselected = CBool(My.Settings.Item(g.calendarselected))
 
-            HideUnselectedCheckBox.Checked = startNoinv
+            HideUnselectedCheckBox.Checked = listonlyselected
 
             Me.Text = "Google Calendar Toolkit  - " & g.caltitle
 
@@ -107,7 +107,7 @@ Public Class startup2
 
                 Dim x As Integer = 0
 
-                If startNoinv = True Then
+                If listonlyselected = True Then
 
                     For x = 0 To g.groupCalendarNames.Count - 1
 
@@ -789,10 +789,10 @@ Public Class startup2
 
         ListBox1.Items.Clear()
 
-        startNoinv = HideUnselectedCheckBox.Checked
+        listonlyselected = HideUnselectedCheckBox.Checked
 
 
-        If startNoinv Then
+        If listonlyselected Then
 
             Dim x As Integer = 0
 
@@ -822,7 +822,7 @@ Public Class startup2
 
         End If
 
-        My.Settings.Item(g.calendarselected) = startNoinv
+        My.Settings.Item(g.calendarselected) = listonlyselected
 
     End Sub
 
