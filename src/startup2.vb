@@ -603,10 +603,10 @@ Public Class startup2
 
                 End If
 
-                form1.DataGridView1.Columns(g.idcolumn).Visible = False '"ID"
-                form1.DataGridView1.Columns(g.contentcolumn).Visible = False '"Content"
-                form1.DataGridView1.Columns(g.calendarnamecolumn).Visible = False '"Calendar Name"
-                form1.DataGridView1.Columns(g.sequencecolumn).Visible = False '"Sequence"
+                form1.DataGridView1.Columns(g.idcolumn).Visible = False
+                form1.DataGridView1.Columns(g.contentcolumn).Visible = False
+                form1.DataGridView1.Columns(g.calendarnamecolumn).Visible = False
+                form1.DataGridView1.Columns(g.sequencecolumn).Visible = False
 
                 form1.DataGridView1.Columns(g.calendarindexcolumn).Visible = False
 
@@ -614,7 +614,7 @@ Public Class startup2
 
                     form1.DataGridView1.Columns(g.recurrencecolumn).Visible = False
                     form1.DataGridView1.Columns(g.attendeescolumn).Visible = False
-                    form1.DataGridView1.Columns(g.notesstoredcolumn).Visible = False '"Notes Stored"
+                    form1.DataGridView1.Columns(g.notesstoredcolumn).Visible = False
                     form1.DataGridView1.Columns(g.createdcolumn).Visible = False
                     form1.DataGridView1.Columns(g.organizercolumn).Visible = False
                     form1.DataGridView1.Columns(g.updatedcolumn).Visible = False
