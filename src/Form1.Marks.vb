@@ -7,7 +7,7 @@ Partial Public Class Form1
     ''' </summary>
     Private hideinsync As Boolean
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 选择ToolStripMenuItem.Click
+    Private Sub 选择ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 选择ToolStripMenuItem.Click
         Try
             ' When gview.askshowprivate is set, the toggle needs a Yes answer. DefaultButton2
             ' makes No the default, so pressing Enter cancels and nothing changes.

@@ -4,7 +4,7 @@ Public Class startup2
 
     Dim listonlyselected As Boolean
 
-    Private Sub _Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub startup2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' CBool turns a missing (Nothing) setting into False.
         g.StartWithoutInvitesCheckbox = CBool(My.Settings.Item(g.tagsearchingsetting))
@@ -173,7 +173,7 @@ Public Class startup2
     ''' <summary>
     ''' Closing this window also closes form4.
     ''' </summary>
-    Private Sub _closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub startup2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         form4.Close()
 
@@ -420,7 +420,7 @@ Public Class startup2
     ''' The box state is kept in g and in settings under the same key, and both are read again each
     ''' time the window is shown.
     ''' </summary>
-    Private Sub ON_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
 
         If CheckBox1.Checked Then
 
@@ -827,8 +827,8 @@ Public Class startup2
     End Sub
 
     ''' <summary>
-    ''' KeyPreview, set in _Load, lets Enter reach this handler from any focused control. Enter
-    ''' clicks Button2, so it starts the load only while that button is enabled.
+    ''' KeyPreview, set in startup2_Load, lets Enter reach this handler from any focused control.
+    ''' Enter clicks Button2, so it starts the load only while that button is enabled.
     ''' </summary>
     Private Sub startup2_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
 
