@@ -347,7 +347,7 @@ Partial Public Class Form1
     Private Sub ResetTextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoVisibleTextEditsToolStripMenuItem.Click
         ' Scroll position and selection are saved before the rows change and restored after
         ' AcceptChanges.
-        gdata.firstdisplayedrow = dgv.FirstDisplayedScrollingRowIndex
+        gview.firstdisplayedrow = dgv.FirstDisplayedScrollingRowIndex
         SaveSelectedRows()
 
         resettingtext = True
@@ -395,7 +395,7 @@ Partial Public Class Form1
 
         gdata.dt.AcceptChanges()
 
-        dgv.FirstDisplayedScrollingRowIndex = gdata.firstdisplayedrow
+        dgv.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow
 
         RestoreSelectedRows()
 
@@ -408,7 +408,7 @@ Partial Public Class Form1
 
 
     Private Sub FindReplaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchReplaceToolStripMenuItem.Click
-        gdata.firstdisplayedrow = dgv.FirstDisplayedScrollingRowIndex
+        gview.firstdisplayedrow = dgv.FirstDisplayedScrollingRowIndex
         SaveSelectedRows()
 
         searchreplace.ShowDialog()
@@ -491,7 +491,7 @@ Partial Public Class Form1
                 ' Commits before the scroll position, selection and totals are restored.
                 gdata.dt.AcceptChanges()
 
-                dgv.FirstDisplayedScrollingRowIndex = gdata.firstdisplayedrow
+                dgv.FirstDisplayedScrollingRowIndex = gview.firstdisplayedrow
 
                 RestoreSelectedRows()
 

@@ -1,8 +1,8 @@
 Imports Google.Apis.Calendar.v3.Data
 
 ''' <summary>
-''' The main window's data: the events table under the name the main window uses, the totals and
-''' scroll values, what the Search and Replace window chose (g_*), read in the main window's own
+''' The main window's data: the events table under the name the main window uses, the deleted rows'
+''' count for the totals, what the Search and Replace window chose (g_*), read in the main window's own
 ''' terms, and the events table's columns for marks, loaded copies and the short-named columns.
 ''' </summary>
 Public Module gdata
@@ -18,8 +18,6 @@ Public Module gdata
 
     Public extrarow As Integer
     Public timeish As Boolean
-    ' The grid's first shown row, kept while the text is edited.
-    Public firstdisplayedrow As Integer
     ' The calendar indexes loaded when the grid was last bound.
     Public loadedcalendars As New List(Of Integer)
 

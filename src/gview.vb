@@ -10,7 +10,7 @@ Public Module gview
     Public showprivate As Boolean
     ' Show private asks before it changes.
     Public askshowprivate As Boolean = True
-    ' The grid's first shown row, kept while rows are marked.
+    ' The grid's first shown row, kept while rows are marked or their text edited.
     Public firstdisplayedrow As Integer
     ' Rows marked HIDDEN are shown (Show) or left out of the grid (Hide).
     Public hiddenshown As Boolean = True
